@@ -284,7 +284,7 @@ Partial Public Class CalcularFrete
     End Sub
 
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ComboTipoTransporte.SelectedIndex = -1
         ComboTipoTransporte.Items.Clear()
         TxtRegião.Items.Clear()
@@ -292,7 +292,7 @@ Partial Public Class CalcularFrete
         Close()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Cursor = Cursors.WaitCursor
         frmTelaPedidos.VerificarLançamento()
         frmTelaPedidos.txtCodProdTB1.Text = "01000"

@@ -62,6 +62,8 @@ Partial Public Class CalcularFrete
             MsgBox("Erro na leitura do endereço do cliente, icms sobre o frete não calculado.", MsgBoxStyle.Critical)
             Return
         End If
+        TxtEstado.Text = Endereços.Estado
+        TxtCidade.Text = Endereços.Cidade
         Estados = Oestados.ConsultarEstadoPorsigla(Endereços.Estado)
         If Estados Is Nothing Then
             MsgBox("Erro na leitura do estado do cliente, icms sobre o frete não calculado.", MsgBoxStyle.Critical)
@@ -92,7 +94,7 @@ Partial Public Class CalcularFrete
 
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
         ComboTipoTransporte.Text = ""
 
@@ -119,7 +121,7 @@ Partial Public Class CalcularFrete
         txtTotalCalcular.Text = 0
     End Sub
 
-    Private Sub ComboTipoTransporte_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboTipoTransporte_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboTipoTransporte.SelectedIndexChanged
         If ComboTipoTransporte.Text = "Terrestre - TNT" Then
             ' OleDb binds ? by position, so the uf value must be added before the city.
             Sql = "select * from TNT_Cidades where uf = ? and  municípios = ?"
@@ -198,7 +200,7 @@ Partial Public Class CalcularFrete
 
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
 
 
 
@@ -288,7 +290,7 @@ Partial Public Class CalcularFrete
         Dim response As DisplayQuotationByClientRS = wrapper.displayQuotationByClient(request)
 
 
-        MsgBox(response)
+        MsgBox(response.ToString)
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -411,7 +413,7 @@ Partial Public Class CalcularFrete
         DataGridVolumes.Columns.Item(7).Width = 60
         DataGridVolumes.Columns.Item(7).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
     End Sub
-    Private Sub txtAltura_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtAltura_KeyDown(sender As Object, e As KeyEventArgs) Handles txtAltura.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtLargura.Focus()
 
@@ -423,7 +425,7 @@ Partial Public Class CalcularFrete
 
     End Sub
 
-    Private Sub txtLargura_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtLargura_KeyDown(sender As Object, e As KeyEventArgs) Handles txtLargura.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtComprimento.Focus()
 
@@ -434,7 +436,7 @@ Partial Public Class CalcularFrete
 
     End Sub
 
-    Private Sub txtComprimento_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtComprimento_KeyDown(sender As Object, e As KeyEventArgs) Handles txtComprimento.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtPeso.Focus()
 
@@ -449,7 +451,7 @@ Partial Public Class CalcularFrete
 
     End Sub
 
-    Private Sub txtPeso_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtPeso_KeyDown(sender As Object, e As KeyEventArgs) Handles txtPeso.KeyDown
         If e.KeyCode = Keys.Enter Then
             Button6.PerformClick()
 
@@ -462,7 +464,7 @@ Partial Public Class CalcularFrete
 
     End Sub
 
-    Private Sub Button9_Click(sender As Object, e As EventArgs)
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
         If txtPedidoAdicional.Text.Trim = "" Then Exit Sub
         ' The number is listed before the lookup, so it stays in the list even when the order is
         ' not found. The same number entered twice is summed twice.
@@ -506,7 +508,7 @@ Partial Public Class CalcularFrete
 
     End Sub
 
-    Private Sub Button7_Click_1(sender As Object, e As EventArgs)
+    Private Sub Button7_Click_1(sender As Object, e As EventArgs) Handles Button7.Click
         ' Removes every volume of the current order, then reloads the grid.
         Sql = "  delete * from pedidosVolume where número = ?"
         Try
@@ -522,7 +524,7 @@ Partial Public Class CalcularFrete
         CarregaGridVolumes()
     End Sub
 
-    Private Sub Button8_Click_1(sender As Object, e As EventArgs)
+    Private Sub Button8_Click_1(sender As Object, e As EventArgs) Handles Button8.Click
         For Each row In DataGridVolumes.Rows
             If row.selected Then
                 Sql = "  delete * from pedidosVolume where número = ? and volumes = ?"

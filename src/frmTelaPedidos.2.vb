@@ -221,7 +221,7 @@ Partial Public Class frmTelaPedidos
         End Try
     End Sub
 
-    Private Sub btnSalvar_Click(sender As Object, e As EventArgs)
+    Private Sub btnSalvar_Click(sender As Object, e As EventArgs) Handles btnSalvar.Click
         ' Only the first failing check is reported, and each one moves focus to the field
         ' concerned.
         If DataGridviewPedido1.Rows.Count = 0 Then

@@ -181,7 +181,7 @@ Partial Public Class frmTelaPedidos
 
                 MsgBox("Pedido Conferido.", MsgBoxStyle.Information)
 
-                FrmCalcularFrete.ShowDialog()
+                CalcularFrete.ShowDialog()
 
                 txtPedNumTB1.Focus()
 

@@ -1,0 +1,4 @@
+Namespace BLL
+    Public Class Log
+    End Class
+End Namespace

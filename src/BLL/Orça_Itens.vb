@@ -1,0 +1,4 @@
+Namespace BLL
+    Public Class Orça_Itens
+    End Class
+End Namespace

@@ -1,0 +1,4 @@
+Namespace BLL
+    Public Class Região
+    End Class
+End Namespace

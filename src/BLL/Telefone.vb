@@ -1,0 +1,4 @@
+Namespace BLL
+    Public Class Telefone
+    End Class
+End Namespace

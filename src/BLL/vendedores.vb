@@ -1,0 +1,4 @@
+Namespace BLL
+    Public Class vendedores
+    End Class
+End Namespace
