@@ -356,7 +356,7 @@ Partial Public Class CalcularFrete
         ' reads Cells(0) as Número and Cells(1) as Volume.
         Sql = "Select Número, volumes as Volume, largura,Altura,Profundidade as Comprimento,PesoProduto as Peso,PesoEmbalagem as Embalagem,PesoTotal from pedidosvolume where número = ? order by volumes "
 
-        DataGridVolumes.DataSource = ""
+        DataGridVolumes.DataSource = Nothing
         Conexao = New OleDbConnection(ConnectionString)
         If Conexao.State = ConnectionState.Closed Then
             Conexao.Open()
@@ -397,7 +397,7 @@ Partial Public Class CalcularFrete
         ' Cor de linhas impares
         DataGridVolumes.AlternatingRowsDefaultCellStyle.BackColor = Color.Beige
 
-        DataGridVolumes.Columns.Item(0).Width = 0
+        DataGridVolumes.Columns.Item(0).Visible = False
         DataGridVolumes.Columns.Item(1).Width = 50
         DataGridVolumes.Columns.Item(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         DataGridVolumes.Columns.Item(2).Width = 60

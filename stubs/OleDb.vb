@@ -94,11 +94,23 @@ Namespace Global.System.Data.OleDb
         Private Function Comando() As SqliteCommand
             If Connection.State = ConnectionState.Closed Then Throw New InvalidOperationException("ExecuteReader requer uma conexão aberta. O estado atual da conexão é fechada.")
             ' Jet's "Delete * from" is SQLite's "Delete from".
-            Dim c As New SqliteCommand(Regex.Replace(CommandText, "^\s*delete\s+\*\s+from", "Delete from", RegexOptions.IgnoreCase), Connection.Sqlite)
+            Dim sql = Regex.Replace(CommandText, "^\s*delete\s+\*\s+from", "Delete from", RegexOptions.IgnoreCase)
+            sql = Regex.Replace(sql, "'([^']*)'", Function(m) If(TypeOf Numero(m.Groups(1).Value) Is Decimal, CDec(Numero(m.Groups(1).Value)).ToString(Globalization.CultureInfo.InvariantCulture), m.Value))
+            Dim c As New SqliteCommand(sql, Connection.Sqlite)
             For Each valor In Parameters
-                c.Parameters.Add(New SqliteParameter With {.Value = valor})
+                c.Parameters.Add(New SqliteParameter With {.Value = Numero(valor)})
             Next
             Return c
+        End Function
+
+        ' Jet stores a number written in the regional format ("2,5", "1.234,50", "R$ 28,50") as a
+        ' number; SQLite would keep that text. Such texts go to SQLite as numbers.
+        Private Shared Function Numero(ByVal valor As Object) As Object
+            Dim texto = TryCast(valor, String), numeroLido As Decimal
+            Dim regional = Globalization.CultureInfo.CurrentCulture
+            If texto IsNot Nothing AndAlso (texto.Contains(regional.NumberFormat.NumberDecimalSeparator) OrElse texto.Contains(regional.NumberFormat.CurrencySymbol)) AndAlso
+                Decimal.TryParse(texto, Globalization.NumberStyles.Currency, regional, numeroLido) Then Return numeroLido
+            Return valor
         End Function
 
         Public Function ExecuteNonQuery() As Integer
@@ -117,16 +129,22 @@ Namespace Global.System.Data.OleDb
             If Connection.Excel Then Return Planilha()
             Dim t As New DataTable
             Using c = Comando(), r = c.ExecuteReader()
+                Dim linhas As New List(Of Object())
+                While r.Read()
+                    Dim valores(r.FieldCount - 1) As Object
+                    r.GetValues(valores)
+                    linhas.Add(valores)
+                End While
+                ' Each column takes the type its values share, as Jet's columns have one type.
                 For i = 0 To r.FieldCount - 1
                     Dim nome = r.GetName(i)
                     If t.Columns.Contains(nome) Then nome &= i
-                    t.Columns.Add(nome, GetType(Object))
+                    Dim tipos = linhas.Select(Function(l) l(i)).Where(Function(v) Not TypeOf v Is DBNull).Select(Function(v) v.GetType()).Distinct().ToList()
+                    t.Columns.Add(nome, If(tipos.Count = 1, tipos(0), GetType(Object)))
                 Next
-                Dim valores(r.FieldCount - 1) As Object
-                While r.Read()
-                    r.GetValues(valores)
-                    t.Rows.Add(valores)
-                End While
+                For Each linha In linhas
+                    t.Rows.Add(linha)
+                Next
             End Using
             Return t
         End Function

@@ -186,8 +186,9 @@ CREATE TABLE telefones (
     Ramal TEXT
 );
 
+-- The seller's code is text: the Operador combo is selected by the code as text.
 CREATE TABLE vendedores (
-    código NUMBER,
+    código TEXT,
     nome TEXT
 );
 

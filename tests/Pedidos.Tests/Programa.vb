@@ -28,7 +28,15 @@ Public Module Programa
         Dim r = principal.BeginInvoke(acao)
         If Not r.AsyncWaitHandle.WaitOne(120000) Then Throw New TimeoutException("A tela não respondeu.")
         principal.EndInvoke(r)
+        If Erro IsNot Nothing Then
+            Dim e = Erro
+            Erro = Nothing
+            Throw New Exception("Erro não tratado na tela: " & e.Message, e)
+        End If
     End Sub
+
+    ' An exception that escaped an event of the program (Application.ThreadException).
+    Private Erro As Exception
 
     Private Function Iniciar() As Form
         SyncLock Trava
@@ -53,6 +61,7 @@ Public Module Programa
     ' The first idle moment of the program's thread: the main window is loaded and shown.
     Private Sub Pronto(sender As Object, e As EventArgs)
         RemoveHandler Application.Idle, AddressOf Pronto
+        AddHandler Application.ThreadException, Sub(o, ev) Erro = ev.Exception
         Principal = Aplicacao.ApplicationContext.MainForm
         Dim relogio As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler relogio.Tick, AddressOf Vigiar
@@ -64,18 +73,23 @@ Public Module Programa
     Public Principal As Form
     Private Tela As Form
 
+    Private ReadOnly Vistos As New HashSet(Of Form)
+
+    ' A dialog's action runs after this tick (BeginInvoke), so that the message boxes it raises
+    ' are seen by the next ticks.
     Private Sub Vigiar(sender As Object, e As EventArgs)
+        Vistos.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Modal OrElse Not f.Visible OrElse f.Tag Is "visto" Then Continue For
-            f.Tag = "visto"
+            If Not f.Modal OrElse Not f.Visible OrElse Not f.IsHandleCreated OrElse Not Vistos.Add(f) Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
                 Mensagens.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = If(Respostas.Count > 0, Respostas.Dequeue(), DialogResult.No)
             ElseIf Dialogos.Count > 0 Then
-                Dialogos.Dequeue()(f)
+                Dim acao = Dialogos.Dequeue()
+                f.BeginInvoke(New Action(Sub() acao(f)))
             Else
                 Mensagens.Add(f.Text)
-                f.Close()
+                f.BeginInvoke(New Action(AddressOf f.Close))
             End If
         Next
     End Sub
