@@ -546,6 +546,8 @@ Partial Public Class CalcularFrete
                 ' reload.
                 Conexao.Close()
                 CarregaGridVolumes()
+                ' The reload replaces the grid's rows, which ends this loop over them.
+                Exit For
             End If
         Next
 

@@ -289,7 +289,6 @@ Partial Class CalcularFrete
         Me.Button5.Text = "Latam Web"
         Me.Button5.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.Button5.UseVisualStyleBackColor = True
-        Me.Button5.Visible = False
         '
         'Button4
         '
@@ -301,7 +300,6 @@ Partial Class CalcularFrete
         Me.Button4.Text = "Importar"
         Me.Button4.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.Button4.UseVisualStyleBackColor = True
-        Me.Button4.Visible = False
         '
         'Button3
         '

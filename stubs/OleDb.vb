@@ -128,11 +128,15 @@ Namespace Global.System.Data.OleDb
         Friend Function Tabela() As DataTable
             If Connection.Excel Then Return Planilha()
             Dim t As New DataTable
-            Using c = Comando(), r = c.ExecuteReader()
+            Using c = Comando(), r = Consultar(c)
                 Dim linhas As New List(Of Object())
                 While r.Read()
                     Dim valores(r.FieldCount - 1) As Object
                     r.GetValues(valores)
+                    ' Dates are kept as text (yyyy/MM/dd, or dd/MM/yyyy); Jet gives them as dates.
+                    For i = 0 To valores.Length - 1
+                        If TypeOf valores(i) Is String AndAlso Regex.IsMatch(valores(i), "^(\d{4}/\d{2}/\d{2}|\d{2}/\d{2}/\d{4})$") Then valores(i) = Date.Parse(valores(i), Globalization.CultureInfo.CurrentCulture)
+                    Next
                     linhas.Add(valores)
                 End While
                 ' Each column takes the type its values share, as Jet's columns have one type.
@@ -147,6 +151,20 @@ Namespace Global.System.Data.OleDb
                 Next
             End Using
             Return t
+        End Function
+
+        ' Jet lets a column list use a name that an earlier "x as nome" gave ("descto as desconto,
+        ' qte*valor-desconto"); SQLite does not, so there the name is replaced by what it names.
+        Private Shared Function Consultar(ByVal c As SqliteCommand) As SqliteDataReader
+            Try
+                Return c.ExecuteReader()
+            Catch ex As SqliteException When Regex.IsMatch(ex.Message, "no such column: \w+")
+                Dim nome = Regex.Match(ex.Message, "no such column: (\w+)").Groups(1).Value
+                Dim definição = Regex.Match(c.CommandText, "([\w.]+)\s+as\s+" & nome & "\b", RegexOptions.IgnoreCase)
+                If Not definição.Success Then Throw
+                c.CommandText = Regex.Replace(c.CommandText, "(?<!\bas\s+)\b" & nome & "\b", definição.Groups(1).Value, RegexOptions.IgnoreCase)
+                Return c.ExecuteReader()
+            End Try
         End Function
 
         ' SELECT * FROM [Sheet$]: that sheet of the workbook, its first row as column names.
