@@ -174,9 +174,8 @@ Namespace Global.System.Data.OleDb
             Using arquivo = IO.File.OpenRead(Connection.Arquivo), r = ExcelDataReader.ExcelReaderFactory.CreateReader(arquivo)
                 Do
                     If Not String.Equals(r.Name, folha, StringComparison.OrdinalIgnoreCase) Then Continue Do
-                    Dim valores(r.FieldCount - 1) As Object
                     While r.Read()
-                        r.GetValues(valores)
+                        Dim valores = Enumerable.Range(0, r.FieldCount).Select(Function(i) r.GetValue(i)).ToArray()
                         If t.Columns.Count = 0 Then
                             For i = 0 To valores.Length - 1
                                 t.Columns.Add(Convert.ToString(valores(i)), GetType(Object))

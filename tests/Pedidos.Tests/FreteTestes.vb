@@ -31,10 +31,6 @@ Public Class FreteTestes
         Tecla(frete.txtPeso, Keys.Enter)
     End Sub
 
-    Private Shared Sub Fechar(ByVal frete As CalcularFrete)
-        Executar(Sub() frete.Close())
-    End Sub
-
     <Fact>
     Public Sub Abrir_MostraValorDoPedidoEstadoEDestinoDoTransporte()
         Dim frete = AbrirFrete()
@@ -47,7 +43,6 @@ Public Class FreteTestes
                      frete.ComboTipoTransporte.Text = "Terrestre - Rodomax"
                      Assert.Equal("Grande São Paulo", frete.TxtRegião.Text)
                  End Sub)
-        Fechar(frete)
     End Sub
 
     <Fact>
@@ -67,7 +62,6 @@ Public Class FreteTestes
         Assert.Equal("1000|1|50|40|30|10", Ler("Pedidos", "select número || '|' || volumes || '|' || Altura || '|' || largura || '|' || Profundidade || '|' || PesoTotal from pedidosvolume"))
         Executar(Sub() frete.Button7.PerformClick())
         Assert.Equal(0L, Ler("Pedidos", "select count(*) from pedidosvolume"))
-        Fechar(frete)
     End Sub
 
     <Fact>
@@ -84,7 +78,6 @@ Public Class FreteTestes
                      Assert.Equal(0, frete.ListaPedidos.Items.Count)
                      Assert.Equal(45D, CDec(frete.txtTotalCalcular.Text))
                  End Sub)
-        Fechar(frete)
     End Sub
 
     <Fact>
@@ -103,7 +96,6 @@ Public Class FreteTestes
                      frete.BtnCalcularFrete.PerformClick()
                      Assert.Equal(155D, CDec(frete.TxtValorDoFrete.Text))
                  End Sub)
-        Fechar(frete)
     End Sub
 
     <Fact>
@@ -123,7 +115,6 @@ Public Class FreteTestes
                      Assert.Equal(36.61D, CDec(frete.txtCompFator.Text))
                      Assert.Equal(128.13D, CDec(frete.TxtValorDoFrete.Text)) ' 91.52 x 1.40
                  End Sub)
-        Fechar(frete)
     End Sub
 
     <Fact>
@@ -136,7 +127,6 @@ Public Class FreteTestes
                      Assert.Equal(65D, CDec(frete.TxtValorDoFrete.Text))
                      Assert.Equal(1.2D, CDec(frete.txtCompSobreNfe.Text))
                  End Sub)
-        Fechar(frete)
     End Sub
 
     <Fact>
@@ -144,7 +134,6 @@ Public Class FreteTestes
         Dim frete = AbrirFrete("Terrestre - Jamef")
         Executar(Sub() frete.BtnCalcularFrete.PerformClick())
         Assert.Equal({"Cálculo Jamef Não Disponível"}, Mensagens)
-        Fechar(frete)
     End Sub
 
     <Fact>
@@ -168,7 +157,6 @@ Public Class FreteTestes
         Assert.Contains("Origem: SAO (CEP 01001000)  Destino: GIG (CEP 01040000)", cotação)
         Assert.Contains("Cliente: EMPRESA EXEMPLO", cotação)
         Assert.Contains("Volumes: 1", cotação)
-        Fechar(frete)
     End Sub
 
     <Fact>
@@ -187,7 +175,25 @@ Public Class FreteTestes
                          End Sub)
         Executar(Sub() frete.Button4.PerformClick())
         Assert.Equal({"SP;50,00", "RJ;60,00", "MG;70,00"}, linhas)
-        Fechar(frete)
+    End Sub
+
+    <Fact>
+    Public Sub Importar_MostraAPlanilhaExcelNaGrade()
+        Dim frete = AbrirFrete()
+        Dim planilha = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(FreteTestes).Assembly.Location), "Dados", "tabela-tnt.xlsx")
+        Dim colunas As String() = Nothing, linhas As String() = Nothing
+        Dialogos.Enqueue(Sub(transporte)
+                             Dim importar = DirectCast(transporte, FrmTransporte)
+                             importar.ComboTipoArquivo.Text = "Excel"
+                             Dialogos.Enqueue(Sub(seletor) EscolherArquivo(seletor, planilha))
+                             importar.Button1.PerformClick()
+                             colunas = importar.dgvDados.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToArray()
+                             linhas = importar.dgvDados.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value & "|" & r.Cells(1).Value)).ToArray()
+                             importar.Button3.PerformClick()
+                         End Sub)
+        Executar(Sub() frete.Button4.PerformClick())
+        Assert.Equal({"Peso", "SP - Capital"}, colunas)
+        Assert.Equal({"10|50,5", "20|70"}, linhas)
     End Sub
 
     ''' <summary>Types the file's path in Mono's file dialog and presses its Open button.</summary>

@@ -86,7 +86,14 @@ Public Module Programa
                 f.DialogResult = If(Respostas.Count > 0, Respostas.Dequeue(), DialogResult.No)
             ElseIf Dialogos.Count > 0 Then
                 Dim acao = Dialogos.Dequeue()
-                f.BeginInvoke(New Action(Sub() acao(f)))
+                f.BeginInvoke(New Action(Sub()
+                                             Try
+                                                 acao(f)
+                                             Catch ex As Exception
+                                                 Erro = ex
+                                                 f.Close()
+                                             End Try
+                                         End Sub))
             Else
                 Mensagens.Add(f.Text)
                 f.BeginInvoke(New Action(AddressOf f.Close))

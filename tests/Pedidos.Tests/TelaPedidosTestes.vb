@@ -9,6 +9,10 @@ Public Class TelaPedidosTestes
         Executar(Sub()
                      tela = Pedidos.My.MyProject.Forms.frmTelaPedidos
                      tela.btnLimpar.PerformClick()
+                     ' Windows a test left open or filled are disposed; the next use makes new ones.
+                     Pedidos.My.MyProject.Forms.CalcularFrete = Nothing
+                     Pedidos.My.MyProject.Forms.FrmTransporte = Nothing
+                     Pedidos.My.MyProject.Forms.FrmRelatóriosPedidos = Nothing
                  End Sub)
         Return tela
     End Function
