@@ -1,8 +1,9 @@
 #!/usr/bin/env bash
-# Builds Pedidos, creates its three databases from the schema files when they are missing,
-# and starts the program (under xvfb-run where there is no display).
+# Installs what the machine lacks, builds Pedidos, creates its three databases from the schema
+# files when they are missing, and starts the program (under xvfb-run where there is no display).
 set -e
 cd "$(dirname "$0")"
+./instalar.sh
 dotnet build src/Pedidos.vbproj -nologo -v q
 out=src/bin/Debug/net48
 for db in Pedidos WPED01 Transporte; do
