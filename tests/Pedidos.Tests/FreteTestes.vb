@@ -118,6 +118,21 @@ Public Class FreteTestes
     End Sub
 
     <Fact>
+    Public Sub LimparZeraOCalculoESairFecha()
+        Dim frete = AbrirFrete("Terrestre - TNT")
+        Executar(Sub()
+                     Volume(frete, "1", "50", "40", "30", "10")
+                     frete.BtnCalcularFrete.PerformClick()
+                     frete.Button3.PerformClick()
+                     Assert.Equal("", frete.TxtValorDoFrete.Text)
+                     Assert.Equal("", frete.txtCompTRT.Text)
+                     Assert.Equal("0", frete.txtTotalCalcular.Text)
+                     frete.Button1.PerformClick()
+                     Assert.False(frete.Visible)
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Rodomax_SobeAoMinimoDaRegiao()
         Dim frete = AbrirFrete("Terrestre - Rodomax")
         Executar(Sub()
