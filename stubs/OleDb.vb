@@ -12,6 +12,10 @@ Namespace Global.System.Data.OleDb
         Public Property ConnectionString As String = ""
         Friend Sqlite As SqliteConnection
 
+        Shared Sub New()
+            SqliteFunction.RegisterFunction(GetType(FuncaoVal))
+        End Sub
+
         Public Sub New()
         End Sub
 
@@ -51,7 +55,6 @@ Namespace Global.System.Data.OleDb
             ' Jet does not create a missing database file; neither does this.
             If Not IO.File.Exists(Arquivo) Then Throw New IO.FileNotFoundException("Não foi possível localizar o arquivo '" & Arquivo & "'.", Arquivo)
             If Excel Then Return
-            SqliteFunction.RegisterFunction(GetType(FuncaoVal))
             Sqlite = New SqliteConnection("Data Source=" & Arquivo)
             Sqlite.Open()
         End Sub
@@ -95,7 +98,10 @@ Namespace Global.System.Data.OleDb
             If Connection.State = ConnectionState.Closed Then Throw New InvalidOperationException("ExecuteReader requer uma conexão aberta. O estado atual da conexão é fechada.")
             ' Jet's "Delete * from" is SQLite's "Delete from".
             Dim sql = Regex.Replace(CommandText, "^\s*delete\s+\*\s+from", "Delete from", RegexOptions.IgnoreCase)
-            sql = Regex.Replace(sql, "'([^']*)'", Function(m) If(TypeOf Numero(m.Groups(1).Value) Is Decimal, CDec(Numero(m.Groups(1).Value)).ToString(Globalization.CultureInfo.InvariantCulture), m.Value))
+            sql = Regex.Replace(sql, "'([^']*)'", Function(m)
+                                                      Dim literal = Numero(m.Groups(1).Value)
+                                                      Return If(TypeOf literal Is Decimal, CDec(literal).ToString(Globalization.CultureInfo.InvariantCulture), m.Value)
+                                                  End Function)
             Dim c As New SqliteCommand(sql, Connection.Sqlite)
             For Each valor In Parameters
                 c.Parameters.Add(New SqliteParameter With {.Value = Numero(valor)})

@@ -78,9 +78,11 @@ Public Module Programa
     ' A dialog's action runs after this tick (BeginInvoke), so that the message boxes it raises
     ' are seen by the next ticks.
     Private Sub Vigiar(sender As Object, e As EventArgs)
-        Vistos.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse Not f.Visible OrElse Not f.IsHandleCreated OrElse Not Vistos.Add(f) Then Continue For
+            ' A window shown again (a default instance) is answered again.
+            RemoveHandler f.VisibleChanged, AddressOf Escondido
+            AddHandler f.VisibleChanged, AddressOf Escondido
             If f.GetType().Name = "MessageBoxForm" Then
                 Mensagens.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = If(Respostas.Count > 0, Respostas.Dequeue(), DialogResult.No)
@@ -99,6 +101,10 @@ Public Module Programa
                 f.BeginInvoke(New Action(AddressOf f.Close))
             End If
         Next
+    End Sub
+
+    Private Sub Escondido(sender As Object, e As EventArgs)
+        If Not DirectCast(sender, Form).Visible Then Vistos.Remove(DirectCast(sender, Form))
     End Sub
 
     ''' <summary>A key pressed on a control (its KeyDown, as the keyboard raises it).</summary>
