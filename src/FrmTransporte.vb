@@ -73,6 +73,7 @@ Public Class FrmTransporte
     End Sub
     Private Sub configuraDataGridView()
         Me.Controls.Add(dgvDados) '"Adiciona m DataGridView ao form
+        dgvDados.DataSource = Nothing
 
         ' Example: a file with 3 non-empty lines gives 3 columns.
         dgvDados.ColumnCount = QuantidadeLinhas '"Configura a quantidade de colunas a serem geradas

@@ -15,6 +15,8 @@ Public Class frmPermissao
         Dim permitido = comando.ExecuteReader(CommandBehavior.CloseConnection)
         If permitido.Read Then
             DialogResult = DialogResult.OK
+            txtUsuario.Text = ""
+            txtSenha.Text = ""
         Else
             MsgBox("Usuário ou senha inválidos.", MsgBoxStyle.Critical)
             txtSenha.Text = ""

@@ -24,6 +24,7 @@ Partial Public Class frmTelaPedidos
     Private Sub frmTelaPedidos_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.F2
+                FrmNumPedido.txtNumPedido.Text = ""
                 FrmNumPedido.ShowDialog()
                 If txtPedNumTB1.Text.Trim <> "" Then ChamaPedido_TB1()
             Case Keys.F10

@@ -1,71 +1,71 @@
 -- Main database (Pedidos.mdb): orders, products, clients and their tables.
 -- Created with sqlite3 when the database file is missing (see README). Numbers are
--- NUMBER (numeric affinity, values kept as stored), text and dates TEXT; dates as yyyy/MM/dd.
+-- NUMBER DEFAULT 0 (numeric affinity, values kept as stored, a value left out reads 0), text and dates TEXT; dates as yyyy/MM/dd.
 
 CREATE TABLE pedidos (
-    número NUMBER,
-    lançamento NUMBER,
-    cliente NUMBER,
-    vendedor NUMBER,
+    número NUMBER DEFAULT 0,
+    lançamento NUMBER DEFAULT 0,
+    cliente NUMBER DEFAULT 0,
+    vendedor NUMBER DEFAULT 0,
     produto TEXT,
-    qte NUMBER,
-    valor NUMBER,
-    desconto NUMBER,
-    acrescimo NUMBER,
-    custo NUMBER,
+    qte NUMBER DEFAULT 0,
+    valor NUMBER DEFAULT 0,
+    desconto NUMBER DEFAULT 0,
+    acrescimo NUMBER DEFAULT 0,
+    custo NUMBER DEFAULT 0,
     data TEXT,
-    Pagto NUMBER,
-    Operação NUMBER,
+    Pagto NUMBER DEFAULT 0,
+    Operação NUMBER DEFAULT 0,
     status TEXT,
     hora TEXT,
     nome TEXT,
-    Transporte NUMBER,
-    Condição NUMBER,
+    Transporte NUMBER DEFAULT 0,
+    Condição NUMBER DEFAULT 0,
     obs TEXT,
     SeuPedido TEXT,
     flag TEXT,
-    cupom NUMBER,
-    PerIcms NUMBER,
-    ValIcms NUMBER,
-    PerIpi NUMBER,
-    ValIpi NUMBER,
+    cupom NUMBER DEFAULT 0,
+    PerIcms NUMBER DEFAULT 0,
+    ValIcms NUMBER DEFAULT 0,
+    PerIpi NUMBER DEFAULT 0,
+    ValIpi NUMBER DEFAULT 0,
     DatadeEntrega TEXT,
-    comissao NUMBER,
+    comissao NUMBER DEFAULT 0,
     referência TEXT,
     tabela TEXT,
-    ComissRepres NUMBER,
+    ComissRepres NUMBER DEFAULT 0,
     TipoPedido TEXT,
     StatusPedido TEXT,
     NumNota TEXT,
-    Representante NUMBER,
+    Representante NUMBER DEFAULT 0,
     Volume TEXT,
     Descrição TEXT,
     Descrição2 TEXT,
-    Faturar NUMBER,
-    Faturado NUMBER,
-    Pendente NUMBER,
-    faltas NUMBER,
-    itemcompra NUMBER,
+    Faturar NUMBER DEFAULT 0,
+    Faturado NUMBER DEFAULT 0,
+    Pendente NUMBER DEFAULT 0,
+    faltas NUMBER DEFAULT 0,
+    itemcompra NUMBER DEFAULT 0,
     localização TEXT,
-    PesoBruto NUMBER,
+    PesoBruto NUMBER DEFAULT 0,
     DadosEntrega TEXT,
-    PesoProduto NUMBER,
-    VolumeAltura NUMBER,
-    VolumeLargura NUMBER,
-    VolumeProfundidade NUMBER,
-    PesoEmbalagem NUMBER,
-    VolumeTotal NUMBER,
+    PesoProduto NUMBER DEFAULT 0,
+    VolumeAltura NUMBER DEFAULT 0,
+    VolumeLargura NUMBER DEFAULT 0,
+    VolumeProfundidade NUMBER DEFAULT 0,
+    PesoEmbalagem NUMBER DEFAULT 0,
+    VolumeTotal NUMBER DEFAULT 0,
     DataRecebida TEXT,
     DataRecebidaPor TEXT,
     DataRecebidaDoc TEXT,
     NotaFiscal TEXT,
     Emissão TEXT,
     Orçamento TEXT,
-    Cancelado NUMBER,
+    Cancelado NUMBER DEFAULT 0,
     DataCancelado TEXT,
     CanceladoObs TEXT,
-    CustoPedido NUMBER,
-    FormaPagto NUMBER
+    CustoPedido NUMBER DEFAULT 0,
+    FormaPagto NUMBER DEFAULT 0
 );
 
 CREATE TABLE produtos (
@@ -75,48 +75,48 @@ CREATE TABLE produtos (
     estoque_descrição2 TEXT,
     estoque_DescrReduzida TEXT,
     estoque_CodBarras TEXT,
-    Estoque_Anterior NUMBER,
-    entradas NUMBER,
-    Saídas NUMBER,
-    estoque_reserva NUMBER,
-    estoque_minimo NUMBER,
-    estoque_pedido NUMBER,
-    estoque_custoMédio NUMBER,
-    estoque_CustoReposição NUMBER,
-    estoque_avista NUMBER,
-    estoque_tabela NUMBER,
-    estoque_promocao NUMBER,
-    estoque_desconto NUMBER,
+    Estoque_Anterior NUMBER DEFAULT 0,
+    entradas NUMBER DEFAULT 0,
+    Saídas NUMBER DEFAULT 0,
+    estoque_reserva NUMBER DEFAULT 0,
+    estoque_minimo NUMBER DEFAULT 0,
+    estoque_pedido NUMBER DEFAULT 0,
+    estoque_custoMédio NUMBER DEFAULT 0,
+    estoque_CustoReposição NUMBER DEFAULT 0,
+    estoque_avista NUMBER DEFAULT 0,
+    estoque_tabela NUMBER DEFAULT 0,
+    estoque_promocao NUMBER DEFAULT 0,
+    estoque_desconto NUMBER DEFAULT 0,
     estoque_clafiscal TEXT,
-    estoque_pesoliq NUMBER,
-    estoque_pesobru NUMBER,
+    estoque_pesoliq NUMBER DEFAULT 0,
+    estoque_pesobru NUMBER DEFAULT 0,
     estoque_unidade TEXT,
     estoque_codfor TEXT,
     estoque_ultdata TEXT,
     estoque_ultqte TEXT,
-    estoque_ultcusto NUMBER,
+    estoque_ultcusto NUMBER DEFAULT 0,
     estoque_ultprazo TEXT,
     estoque_linha TEXT,
     estoque_setor TEXT,
     estoque_figura TEXT,
     estoque_memo TEXT,
-    estoque_icms NUMBER,
+    estoque_icms NUMBER DEFAULT 0,
     estoque_Cadastro TEXT,
     estoque_UltVenda TEXT,
-    estoque_margem NUMBER,
-    estoque_margem2 NUMBER,
-    estoque_margem3 NUMBER,
+    estoque_margem NUMBER DEFAULT 0,
+    estoque_margem2 NUMBER DEFAULT 0,
+    estoque_margem3 NUMBER DEFAULT 0,
     estoque_marca TEXT,
-    estoque_grade NUMBER,
-    estoque_ativo NUMBER,
-    Moeda NUMBER,
+    estoque_grade NUMBER DEFAULT 0,
+    estoque_ativo NUMBER DEFAULT 0,
+    Moeda NUMBER DEFAULT 0,
     estoque_local TEXT,
     TipoProduto TEXT,
     SitTributária TEXT,
     decimais TEXT,
-    comissionar NUMBER,
-    BaixaEstoque NUMBER,
-    IcmsBaseCalc NUMBER,
+    comissionar NUMBER DEFAULT 0,
+    BaixaEstoque NUMBER DEFAULT 0,
+    IcmsBaseCalc NUMBER DEFAULT 0,
     SubstTributária TEXT,
     CodSubstTributária TEXT,
     SubstMargem TEXT,
@@ -124,19 +124,19 @@ CREATE TABLE produtos (
     CodEnquadIPi TEXT,
     ModalBCIcms TEXT,
     ModalBCIcmsSubst TEXT,
-    IcmsSubsTTrib NUMBER,
+    IcmsSubsTTrib NUMBER DEFAULT 0,
     cfop TEXT,
     NCM TEXT,
-    PerComissao NUMBER,
-    Tributo NUMBER,
-    TributoST NUMBER,
-    Cubagem NUMBER,
+    PerComissao NUMBER DEFAULT 0,
+    Tributo NUMBER DEFAULT 0,
+    TributoST NUMBER DEFAULT 0,
+    Cubagem NUMBER DEFAULT 0,
     codbarrascaixa TEXT,
-    codbarrascaixaQtde NUMBER
+    codbarrascaixaQtde NUMBER DEFAULT 0
 );
 
 CREATE TABLE clientes (
-    CodigoCliente NUMBER,
+    CodigoCliente NUMBER DEFAULT 0,
     RazaoSocial TEXT,
     Pessoa TEXT,
     CgcCpf TEXT,
@@ -149,22 +149,22 @@ CREATE TABLE clientes (
     Alteração TEXT,
     seguimento TEXT,
     Situação TEXT,
-    Representante NUMBER,
+    Representante NUMBER DEFAULT 0,
     Sobrenome TEXT,
     profissão TEXT,
     UltCompra TEXT,
     Email TEXT,
-    Regiao NUMBER,
-    LimiteCredito NUMBER,
+    Regiao NUMBER DEFAULT 0,
+    LimiteCredito NUMBER DEFAULT 0,
     correspondência TEXT,
     emailNfe TEXT,
     suframa TEXT,
-    ipisuspenso NUMBER
+    ipisuspenso NUMBER DEFAULT 0
 );
 
 CREATE TABLE enderecos (
-    CodCli NUMBER,
-    Codigo NUMBER,
+    CodCli NUMBER DEFAULT 0,
+    Codigo NUMBER DEFAULT 0,
     Descricao TEXT,
     Rua TEXT,
     Numero TEXT,
@@ -177,8 +177,8 @@ CREATE TABLE enderecos (
 );
 
 CREATE TABLE telefones (
-    CodCli NUMBER,
-    Codigo NUMBER,
+    CodCli NUMBER DEFAULT 0,
+    Codigo NUMBER DEFAULT 0,
     Descricao TEXT,
     Telefone TEXT,
     c TEXT,
@@ -193,7 +193,7 @@ CREATE TABLE vendedores (
 );
 
 CREATE TABLE empresa (
-    código NUMBER,
+    código NUMBER DEFAULT 0,
     Empresa TEXT,
     cgc TEXT,
     IEstadual TEXT,
@@ -228,17 +228,17 @@ CREATE TABLE estados (
     Sigla TEXT,
     Estado TEXT,
     SitTributária TEXT,
-    Icms NUMBER,
-    AliqInterna NUMBER,
-    FCP NUMBER,
-    Margem NUMBER,
+    Icms NUMBER DEFAULT 0,
+    AliqInterna NUMBER DEFAULT 0,
+    FCP NUMBER DEFAULT 0,
+    Margem NUMBER DEFAULT 0,
     atualização TEXT,
-    Transporte NUMBER,
+    Transporte NUMBER DEFAULT 0,
     IEST TEXT
 );
 
 CREATE TABLE regiao (
-    codigo NUMBER,
+    codigo NUMBER DEFAULT 0,
     descricao TEXT
 );
 
@@ -255,29 +255,29 @@ CREATE TABLE PedidosStatus (
     RecebidoPor TEXT,
     Documento TEXT,
     Obs TEXT,
-    número NUMBER
+    número NUMBER DEFAULT 0
 );
 
 CREATE TABLE pedidosvolume (
-    número NUMBER,
-    volumes NUMBER,
+    número NUMBER DEFAULT 0,
+    volumes NUMBER DEFAULT 0,
     VolumeInicio TEXT,
     VolumeFim TEXT,
-    Altura NUMBER,
-    largura NUMBER,
-    Profundidade NUMBER,
-    PesoProduto NUMBER,
-    PesoEmbalagem NUMBER,
-    PesoTotal NUMBER,
-    ValorFrete NUMBER,
+    Altura NUMBER DEFAULT 0,
+    largura NUMBER DEFAULT 0,
+    Profundidade NUMBER DEFAULT 0,
+    PesoProduto NUMBER DEFAULT 0,
+    PesoEmbalagem NUMBER DEFAULT 0,
+    PesoTotal NUMBER DEFAULT 0,
+    ValorFrete NUMBER DEFAULT 0,
     Status TEXT,
     NotaFiscal TEXT,
-    ValorNfe NUMBER
+    ValorNfe NUMBER DEFAULT 0
 );
 
 CREATE TABLE orçamentos (
-    número NUMBER,
-    cliente NUMBER,
+    número NUMBER DEFAULT 0,
+    cliente NUMBER DEFAULT 0,
     Data TEXT,
     objeto TEXT,
     marca TEXT,
@@ -300,28 +300,28 @@ CREATE TABLE orçamentos (
     Label15 TEXT,
     Label22 TEXT,
     Valor1 TEXT,
-    valor2 NUMBER,
-    Valor3 NUMBER,
-    Valor4 NUMBER,
-    Valor5 NUMBER,
-    Valor6 NUMBER,
-    Frete NUMBER
+    valor2 NUMBER DEFAULT 0,
+    Valor3 NUMBER DEFAULT 0,
+    Valor4 NUMBER DEFAULT 0,
+    Valor5 NUMBER DEFAULT 0,
+    Valor6 NUMBER DEFAULT 0,
+    Frete NUMBER DEFAULT 0
 );
 
 CREATE TABLE orça_itens (
-    número NUMBER,
-    Lançamento NUMBER,
-    NumPedido NUMBER,
+    número NUMBER DEFAULT 0,
+    Lançamento NUMBER DEFAULT 0,
+    NumPedido NUMBER DEFAULT 0,
     produto TEXT,
-    qte NUMBER,
+    qte NUMBER DEFAULT 0,
     descricao TEXT,
     pedido TEXT,
     referência TEXT,
     original TEXT,
-    valor NUMBER,
-    descto NUMBER,
-    BaseIcmsST NUMBER,
-    ValIcmsST NUMBER,
+    valor NUMBER DEFAULT 0,
+    descto NUMBER DEFAULT 0,
+    BaseIcmsST NUMBER DEFAULT 0,
+    ValIcmsST NUMBER DEFAULT 0,
     dataentrega TEXT
 );
 
@@ -331,38 +331,38 @@ CREATE TABLE tipopedido (
 );
 
 CREATE TABLE transportadora (
-    código NUMBER,
+    código NUMBER DEFAULT 0,
     empresa TEXT,
     fone1 TEXT
 );
 
 CREATE TABLE localização (
-    código NUMBER,
+    código NUMBER DEFAULT 0,
     descrição TEXT
 );
 
 CREATE TABLE condições (
-    código NUMBER,
+    código NUMBER DEFAULT 0,
     descrição TEXT
 );
 
 CREATE TABLE operação (
-    códigooperação NUMBER,
+    códigooperação NUMBER DEFAULT 0,
     descroperação TEXT
 );
 
 CREATE TABLE situação (
-    sit_codigo NUMBER,
+    sit_codigo NUMBER DEFAULT 0,
     sit_descrição TEXT
 );
 
 CREATE TABLE classificação (
-    class_codigo NUMBER,
+    class_codigo NUMBER DEFAULT 0,
     class_descrição TEXT
 );
 
 CREATE TABLE usuarios (
-    idUsuario NUMBER,
+    idUsuario NUMBER DEFAULT 0,
     Usuario TEXT,
     Senha TEXT,
     Ativo TEXT,

@@ -175,28 +175,12 @@ Public Class FreteTestes
     End Sub
 
     <Fact>
-    Public Sub Importar_MostraUmArquivoTextoNaGrade()
-        Dim frete = AbrirFrete()
-        Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "tabela-frete.txt")
-        IO.File.WriteAllLines(arquivo, {"SP;50,00", "", "RJ;60,00", "MG;70,00"})
-        Dim linhas As String() = Nothing
-        Dialogos.Enqueue(Sub(transporte)
-                             Dim importar = DirectCast(transporte, FrmTransporte)
-                             importar.ComboTipoArquivo.Text = "Texto"
-                             Dialogos.Enqueue(Sub(seletor) EscolherArquivo(seletor, arquivo))
-                             importar.Button1.PerformClick()
-                             linhas = importar.dgvDados.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray()
-                             importar.Button3.PerformClick()
-                         End Sub)
-        Executar(Sub() frete.Button4.PerformClick())
-        Assert.Equal({"SP;50,00", "RJ;60,00", "MG;70,00"}, linhas)
-    End Sub
-
-    <Fact>
-    Public Sub Importar_MostraAPlanilhaExcelNaGrade()
+    Public Sub Importar_MostraAPlanilhaExcelEDepoisUmArquivoTextoNaGrade()
         Dim frete = AbrirFrete()
         Dim planilha = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(FreteTestes).Assembly.Location), "Dados", "tabela-tnt.xlsx")
-        Dim colunas As String() = Nothing, linhas As String() = Nothing
+        Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "tabela-frete.txt")
+        IO.File.WriteAllLines(arquivo, {"SP;50,00", "", "RJ;60,00", "MG;70,00"})
+        Dim colunas As String() = Nothing, linhas As String() = Nothing, linhasTexto As String() = Nothing
         Dialogos.Enqueue(Sub(transporte)
                              Dim importar = DirectCast(transporte, FrmTransporte)
                              importar.ComboTipoArquivo.Text = "Excel"
@@ -204,11 +188,18 @@ Public Class FreteTestes
                              importar.Button1.PerformClick()
                              colunas = importar.dgvDados.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToArray()
                              linhas = importar.dgvDados.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value & "|" & r.Cells(1).Value)).ToArray()
+                             ' The same opening then shows a text file, one line a row.
+                             importar.ComboTipoArquivo.Text = "Texto"
+                             Dialogos.Enqueue(Sub(seletor) EscolherArquivo(seletor, arquivo))
+                             importar.Button1.PerformClick()
+                             linhasTexto = importar.dgvDados.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray()
                              importar.Button3.PerformClick()
                          End Sub)
         Executar(Sub() frete.Button4.PerformClick())
         Assert.Equal({"Peso", "SP - Capital"}, colunas)
         Assert.Equal({"10|50,5", "20|70"}, linhas)
+        Assert.Equal({"SP;50,00", "RJ;60,00", "MG;70,00"}, linhasTexto)
+        Assert.Empty(Mensagens)
     End Sub
 
     ''' <summary>Types the file's path in Mono's file dialog and presses its Open button.</summary>

@@ -140,7 +140,8 @@ Public Module Programa
     ''' <summary>
     ''' Empty databases (made from the schema files when missing) with the data most tests share:
     ''' sellers, statuses, the company, client 45 in São Paulo, products 100, 200 and 300, and
-    ''' order 1000 (status 0) with 10 of product 100 at 2.50 and 5 of product 200 at 4.00.
+    ''' order 1000 (status 0) with 10 of product 100 at 2.50 and 5 of product 200 at 4.00 (a line
+    ''' inserted without desconto, which reads 0).
     ''' </summary>
     Public Sub NovoBanco()
         For Each banco In {"Pedidos", "WPED01", "Transporte"}
@@ -177,7 +178,7 @@ Public Module Programa
             insert into produtos (estoque_codigo, estoque_descrição, estoque_local, NCM, Cubagem, estoque_pesoliq) values ('300', 'ARRUELA', '1', '7318', 0.01, 0.02);
             insert into pedidos (número, lançamento, cliente, vendedor, valor, desconto, data, status, StatusPedido, tabela, TipoPedido, Representante, Descrição) values (1000, 0, 45, 1, 45, 0, '2026/12/10', '0', '1', '1', 'V', 2, '');
             insert into pedidos (número, lançamento, cliente, vendedor, produto, qte, valor, desconto, data, status, Descrição, Faturar) values (1000, 1, 45, 1, '100', 10, 2.5, 0, '2026/12/10', '0', '', 10);
-            insert into pedidos (número, lançamento, cliente, vendedor, produto, qte, valor, desconto, data, status, Descrição, Faturar) values (1000, 2, 45, 1, '200', 5, 4, 0, '2026/12/10', '0', '', 5);")
+            insert into pedidos (número, lançamento, cliente, vendedor, produto, qte, valor, data, status, Descrição, Faturar) values (1000, 2, 45, 1, '200', 5, 4, '2026/12/10', '0', '', 5);")
     End Sub
 
 End Module

@@ -86,6 +86,26 @@ Public Class TelaPedidosTestes
     End Sub
 
     <Fact>
+    Public Sub F2_SegundoPedidoDaSessaoAbreACaixaVazia()
+        Dim tela = NovaConferencia()
+        Gravar("Pedidos", "insert into pedidos (número, lançamento, cliente, produto, qte, Descrição) values (1001, 0, 45, null, 0, ''), (1001, 1, 45, '300', 4, '')")
+        Dim caixa As String = Nothing
+        Executar(Sub()
+                     ChamarPedido(tela, "1000")
+                     tela.btnLimpar.PerformClick()
+                     Dialogos.Enqueue(Sub(f)
+                                          Dim número = DirectCast(f, FrmNumPedido).txtNumPedido
+                                          caixa = número.Text
+                                          número.Text &= "1001"
+                                          Tecla(f, Keys.Enter)
+                                      End Sub)
+                     Tecla(tela, Keys.F2)
+                     Assert.Equal({"300"}, Coluna(tela.DataGridviewPedido2, "produto"))
+                 End Sub)
+        Assert.Equal("", caixa)
+    End Sub
+
+    <Fact>
     Public Sub ItensDigitadosVaoParaPedido1EExcluirItemTiraOItemComLog()
         Dim tela = NovaConferencia()
         Executar(Sub()
@@ -276,6 +296,16 @@ Public Class TelaPedidosTestes
                  End Sub)
         Assert.Equal(DialogResult.OK, resultado)
         Assert.Equal({"Usuário ou senha inválidos."}, Mensagens)
+
+        ' The next opening does not keep the accepted user and password.
+        Dialogos.Enqueue(Sub(f)
+                             Dim senha = DirectCast(f, frmPermissao)
+                             senha.btnOk.PerformClick()
+                             Assert.True(senha.Visible)
+                             senha.Close()
+                         End Sub)
+        Executar(Sub() tela.VerificaStatusPedido_TB1())
+        Assert.Equal(2, Mensagens.Count)
     End Sub
 
     <Fact>
