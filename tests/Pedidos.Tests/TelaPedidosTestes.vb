@@ -17,10 +17,12 @@ Public Class TelaPedidosTestes
         Return tela
     End Function
 
-    ''' <summary>F2, the number typed in FrmNumPedido, Enter.</summary>
+    ''' <summary>F2, the number typed in FrmNumPedido (which opens empty), Enter.</summary>
     Friend Shared Sub ChamarPedido(ByVal tela As frmTelaPedidos, ByVal número As String)
         Dialogos.Enqueue(Sub(f)
-                             DirectCast(f, FrmNumPedido).txtNumPedido.Text = número
+                             Dim caixa = DirectCast(f, FrmNumPedido).txtNumPedido
+                             Assert.Equal("", caixa.Text)
+                             caixa.Text = número
                              Tecla(f, Keys.Enter)
                          End Sub)
         Tecla(tela, Keys.F2)
@@ -89,20 +91,12 @@ Public Class TelaPedidosTestes
     Public Sub F2_SegundoPedidoDaSessaoAbreACaixaVazia()
         Dim tela = NovaConferencia()
         Gravar("Pedidos", "insert into pedidos (número, lançamento, cliente, produto, qte, Descrição) values (1001, 0, 45, null, 0, ''), (1001, 1, 45, '300', 4, '')")
-        Dim caixa As String = Nothing
         Executar(Sub()
                      ChamarPedido(tela, "1000")
                      tela.btnLimpar.PerformClick()
-                     Dialogos.Enqueue(Sub(f)
-                                          Dim número = DirectCast(f, FrmNumPedido).txtNumPedido
-                                          caixa = número.Text
-                                          número.Text &= "1001"
-                                          Tecla(f, Keys.Enter)
-                                      End Sub)
-                     Tecla(tela, Keys.F2)
+                     ChamarPedido(tela, "1001")
                      Assert.Equal({"300"}, Coluna(tela.DataGridviewPedido2, "produto"))
                  End Sub)
-        Assert.Equal("", caixa)
     End Sub
 
     <Fact>
