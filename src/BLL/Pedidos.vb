@@ -24,11 +24,15 @@ Namespace BLL
         ''' matching filtro, a text of " and ..." conditions that may name clientes.
         ''' </summary>
         Public Function ConsultarListaDePedidosPorData(ByVal inicial As String, ByVal final As String, ByVal filtro As String) As List(Of Model.Pedidos)
-            Return Lista(Of Model.Pedidos)(ConnectionString, "select * from pedidos where lançamento = 0 and número in (select pedidos.número from pedidos left join clientes on pedidos.cliente = clientes.codigocliente where pedidos.data between ? and ?" & filtro & ") order by número", inicial, final)
+            Return ListaDePedidos("data", inicial, final, filtro)
         End Function
 
         Public Function ConsultarListaDePedidosPorNúmero(ByVal inicial As String, ByVal final As String, ByVal filtro As String) As List(Of Model.Pedidos)
-            Return Lista(Of Model.Pedidos)(ConnectionString, "select * from pedidos where lançamento = 0 and número in (select pedidos.número from pedidos left join clientes on pedidos.cliente = clientes.codigocliente where pedidos.número between ? and ?" & filtro & ") order by número", inicial, final)
+            Return ListaDePedidos("número", inicial, final, filtro)
+        End Function
+
+        Private Function ListaDePedidos(ByVal coluna As String, ByVal inicial As String, ByVal final As String, ByVal filtro As String) As List(Of Model.Pedidos)
+            Return Lista(Of Model.Pedidos)(ConnectionString, "select * from pedidos where lançamento = 0 and número in (select pedidos.número from pedidos left join clientes on pedidos.cliente = clientes.codigocliente where pedidos." & coluna & " between ? and ?" & filtro & ") order by número", inicial, final)
         End Function
 
     End Class
