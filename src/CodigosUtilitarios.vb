@@ -125,11 +125,13 @@ Friend Class CodigosUtilitarios
 
         Sql = "select sum(valor*qte) as ValorTotal from " & AbaTabelaPedido & ""
         cmd = New OleDb.OleDbCommand(Sql, ConexaoWped)
-        MyDR = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+        MyDR = cmd.ExecuteReader()
 
-        If MyDR.Read Then
+        ' An empty order table sums to null, and its subtotal stays as it was.
+        If MyDR.Read AndAlso Not IsDBNull(MyDR("ValorTotal")) Then
             VALOR_SUBTOTAL = Format(CDbl(MyDR("ValorTotal")), "###,##0.00")
         End If
+        MyDR.Close()
 
         Dim Totalite As Decimal = Nothing
         Sql = "select lançamento,produto, valor, qte,Total from " & AbaTabelaPedido & ""
@@ -163,11 +165,11 @@ Friend Class CodigosUtilitarios
             Loop
 
             ' Any rounding gap between DESCONTO_RATEIO and the discount actually handed out is
-            ' put on the last row read. The gap is added to or taken from that row's unit
+            ' put on the last row read. The gap is given back to or taken from that row's unit
             ' value, and its Total is recomputed with that row's qte. In the example, the
             ' missing 0.01 comes off the last row.
             If DESCONTO_RATEIO < TotalDescontoRT Then
-                TOTAL_RT = FormatNumber(TOTAL_RT + (DESCONTO_RATEIO - TotalDescontoRT), 2)
+                TOTAL_RT = FormatNumber(TOTAL_RT - (DESCONTO_RATEIO - TotalDescontoRT), 2)
                 MySql = "update " & AbaTabelaPedido & " set desconto = '0', valor ='" & TOTAL_RT & "', Total = '" & TOTAL_RT * Totalite & "'  where produto ='" & Replace(ProdutoRT, "'", "''") & "' and lançamento =" & Contador
             End If
             If DESCONTO_RATEIO > TotalDescontoRT Then
@@ -345,6 +347,7 @@ Friend Class CodigosUtilitarios
             Catch ex As Exception
                 MsgBox(Err.Description, vbCritical, "Erro")
             End Try
+            MyDR.Close()
         End If
     End Sub
     'verifica a classificação do cliente
@@ -371,6 +374,7 @@ Friend Class CodigosUtilitarios
         Catch ex As Exception
             MsgBox(Err.Description, vbCritical, "Erro")
         End Try
+        MyDR.Close()
 
     End Sub
 

@@ -165,11 +165,12 @@ Partial Public Class frmTelaPedidos
         ' is called.
         cmd.Parameters.AddWithValue("@produto", Convert.ToString(DataGridviewPedido1.CurrentRow.Cells("produto").Value))
         cmd.Parameters.AddWithValue("@lancamento", lançamento)
-        ' With CloseConnection, closing this reader also closes ConexaoWped.
-        MyDR = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+        ' The reader is closed before the delete runs on the same connection.
+        MyDR = cmd.ExecuteReader()
 
         Try
             If MyDR.Read Then
+                MyDR.Close()
                 ' The delete and the log entry happen only when the status query found a matching
                 ' item.
                 ModuloPedidos.Sql = "Delete * from pedido1 where produto = ? " & _
@@ -219,6 +220,7 @@ Partial Public Class frmTelaPedidos
         Catch ex As Exception
             MsgBox("Erro Verificando Status do Pedido: " & Err.Description)
         End Try
+        MyDR.Close()
     End Sub
 
     Private Sub btnSalvar_Click(sender As Object, e As EventArgs) Handles btnSalvar.Click

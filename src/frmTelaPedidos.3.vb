@@ -34,6 +34,7 @@ Partial Public Class frmTelaPedidos
             ws_qte2 = 0
             ws_codProduto = ""
             ws_Faltas = False
+            Dim bloqueiaFaltas As Boolean = False
 
             log(String.Format(Now() & " - Conferencia de Pedido: " & txtPedNumTB1.Text & " Iniciar conferência"), App_Path() & "LOGConferência.dat")
 
@@ -56,21 +57,18 @@ Partial Public Class frmTelaPedidos
                 ' This also matches products entered only with quantities that sum to zero.
                 If ws_qte = 0 Then
                     ws_conferencia = ws_conferencia & DataGridviewPedido2.Rows(ROW2.Index).Cells("produto").Value.ToString & " - NÃO INFORMADO  " & vbCrLf
+                    bloqueiaFaltas = True
                 Else
                     If ws_qte = ws_qte2 Then
                         'não faz nada esta OK
                     Else
-                        ' This compares the entered total with this row's quantity, not the summed
-                        ' ws_qte2. If a product is on several order rows, each row is judged on
-                        ' its own.
-                        If ws_qte > DataGridviewPedido2.Rows(ROW2.Index).Cells("quantidade").Value Then
+                        ' The entered total is compared with the product's summed order quantity.
+                        If ws_qte > ws_qte2 Then
                             'não permite, já faturou mais que o pedido
                             ws_conferencia = ws_conferencia & "Quantidade informada maior que o pedido. " & DataGridviewPedido2.Rows(ROW2.Index).Cells("produto").Value.ToString & " - Qtde Informada: " & ws_qte & "    esperada: " & DataGridviewPedido2.Rows(ROW2.Index).Cells("quantidade").Value & vbCrLf
                             log(String.Format(Now() & " - Quantidade informada maior que o pedido: " & txtPedNumTB1.Text & " produto: " & DataGridviewPedido2.Rows(ROW2.Index).Cells("produto").Value.ToString & " - Qtde Informada: " & ws_qte & "    esperada: " & DataGridviewPedido2.Rows(ROW2.Index).Cells("quantidade").Value), App_Path() & "LOGConferência.dat")
-                            ' Only the last mismatched product decides ws_Faltas. An over-quantity
-                            ' here clears a shortage found earlier in the grid, and a later
-                            ' shortage sets it again.
-                            ws_Faltas = False
+                            ' An over-quantity blocks the check, whatever shortages come later.
+                            bloqueiaFaltas = True
                         Else
                             ' For example, 10 ordered and 7 entered gives "Faltam: 3".
                             ws_conferencia = ws_conferencia & DataGridviewPedido2.Rows(ROW2.Index).Cells("produto").Value.ToString & " - Qtde Informada: " & ws_qte & "    esperada: " & DataGridviewPedido2.Rows(ROW2.Index).Cells("quantidade").Value & "   Faltam: " & (DataGridviewPedido2.Rows(ROW2.Index).Cells("quantidade").Value - ws_qte) & vbCrLf
@@ -101,14 +99,15 @@ Partial Public Class frmTelaPedidos
                 Else
                     'Não achou - Erro 
                     ws_conferencia = ws_conferencia & DataGridviewPedido1.Rows(ROW3.Index).Cells("produto").Value.ToString & " - NÃO PERTENCE AO PEDIDO." & vbCrLf
+                    bloqueiaFaltas = True
                 End If
             Next
 
             ' Any message blocks the status change. Over-quantity, missing and foreign items
-            ' always stop here unless ws_Faltas is set. Then answering Yes runs ProcessarFaltas
-            ' and goes on to mark the order checked with those messages still pending.
+            ' always stop here; when there are only shortages, answering Yes runs
+            ' ProcessarFaltas and goes on to mark the order checked.
             If ws_conferencia.Trim <> "" Then
-                If ws_Faltas = True Then
+                If ws_Faltas = True And Not bloqueiaFaltas Then
                     If MsgBox(ws_conferencia & " Deseja Gerar Faltas?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                         log(String.Format(Now() & " - Conferencia de Pedido: " & txtPedNumTB1.Text & " gerar faltas: " & ws_conferencia), App_Path() & "LOGConferência.dat")
                         Exit Sub
@@ -155,9 +154,9 @@ Partial Public Class frmTelaPedidos
                 End Try
 
                 Sql = " insert into PedidosStatus (Codigo,Status,dataStatus,dataRecebida,RecebidoPor,Documento,Obs,número)"
-                ' The Documento column receives the time of day. Today is passed as a String, so
-                ' its text follows the current culture before ConverteDataSQL slices it.
-                Sql = Sql & " values (" & "'" & StatusDoPedido.codigo & "','" & "CONFERIDO" & "','" & ConverteDataSQL(Today) & "','" & ConverteDataSQL(Today) & "',?,'" & TimeOfDay & "',' ',?)"
+                ' The Documento column receives the time of day. Today is passed as dd/MM/yyyy
+                ' text, the form ConverteDataSQL slices.
+                Sql = Sql & " values (" & "'" & StatusDoPedido.codigo & "','" & "CONFERIDO" & "','" & ConverteDataSQL(Today.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)) & "','" & ConverteDataSQL(Today.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)) & "',?,'" & TimeOfDay & "',' ',?)"
 
                 Try
 

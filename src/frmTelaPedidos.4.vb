@@ -38,10 +38,10 @@ Partial Public Class frmTelaPedidos
 
             Else
 
-                ' Only a mismatch splits the line. For example, 10 ordered and 7 checked gives
+                ' Only a shortage splits the line. For example, 10 ordered and 7 checked gives
                 ' NovaQte 3: the existing line is set to qte 7 and faturar 7, and a new line is
                 ' inserted with qte 3 and faltas 3.
-                If ws_qte <> DataGridviewPedido2.Rows(row2.Index).Cells("quantidade").Value Then 'se não faturar tudo gera a falta
+                If ws_qte < DataGridviewPedido2.Rows(row2.Index).Cells("quantidade").Value Then 'se não faturar tudo gera a falta
 
                     NovaQte = DataGridviewPedido2.Rows(row2.Index).Cells("quantidade").Value - ws_qte
 
@@ -58,7 +58,7 @@ Partial Public Class frmTelaPedidos
                         Sql = " update pedidos set qte='" & ws_qte & "', faturar='" & ws_qte & "',faltas=0  where número =? and produto=? and lançamento=?"
 
                         ' The update and the insert each have their own Try. A failed update is
-                        ' logged and shown, but the insert below still runs.
+                        ' logged and shown, and the insert below is skipped for this product.
                         Try
                             ' OLE DB matches ? placeholders by position, not by name. The
                             ' AddWithValue calls must stay in the same order as número, produto,
@@ -77,6 +77,8 @@ Partial Public Class frmTelaPedidos
                                        " Qtde: " & NovaQte & " - " & cboxVendedorTB1.Text & " " & Err.Description & " " & Sql), App_Path & "LOGConferência.dat")
                             MsgBox("Erro ao criar Falta para o item: " & DataGridviewPedido2.Rows(row2.Index).Cells("produto").Value.ToString & _
                                        " Qtde: " & NovaQte & " " & Err.Description, MsgBoxStyle.Critical)
+                            ws_qte = 0
+                            Continue For
                         Finally
                         End Try
 
@@ -235,11 +237,11 @@ Partial Public Class frmTelaPedidos
                 ws_erro = 1
 
             Else
-                ' Only the first checked row for the product is compared with the ordered
+                ' All checked rows for the product are added up and compared with the ordered
                 ' quantity.
-                If ListadePedidos(k).qte <> WListadePedidos(0).qte Then
+                If ListadePedidos(k).qte <> WListadePedidos.Sum(Function(w) w.qte) Then
 
-                    strDif += "Produto: " & ListadePedidos(k).produto & " - " & WListadePedidos(0).Descrição & " -> Pedido:  " & ListadePedidos(k).qte & " -> Conferido:  " & WListadePedidos(0).qte & vbCr
+                    strDif += "Produto: " & ListadePedidos(k).produto & " - " & WListadePedidos(0).Descrição & " -> Pedido:  " & ListadePedidos(k).qte & " -> Conferido:  " & WListadePedidos.Sum(Function(w) w.qte) & vbCr
                     strDif += " " & vbCr
                     ws_erro = 1
 
@@ -270,12 +272,9 @@ Partial Public Class frmTelaPedidos
                     cmd.Parameters.AddWithValue("statusPedido", If(StatusDoPedido.codigo, ""))
                     cmd.Parameters.AddWithValue("numero", txtPedNumTB1.Text)
                     cmd.ExecuteNonQuery()
+                    MsgBox("Pedido Conferido.", MsgBoxStyle.Information)
                 Catch ex As Exception
                     MsgBox("Erro ao Atualizar Status do Pedido Conferido. " & Err.Description, MsgBoxStyle.Critical)
-                Finally
-                    ' Finally also runs after the Catch, so this message appears even when the
-                    ' status update failed.
-                    MsgBox("Pedido Conferido.", MsgBoxStyle.Information)
                 End Try
 
             End If
@@ -288,10 +287,12 @@ Partial Public Class frmTelaPedidos
         ' Verifica se existe Pedido com o Numero.
         Sql = "Select número from pedidos where número = " & Val(txtPedNumTB1.Text)
         cmd = New OleDb.OleDbCommand(Sql, Conexao)
-        ' With CloseConnection, closing this reader also closes Conexao.
-        MyDR = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+        ' The reader is closed before the delete runs on the same connection.
+        MyDR = cmd.ExecuteReader()
+        Dim existe As Boolean = MyDR.Read
+        MyDR.Close()
 
-        If MyDR.Read Then
+        If existe Then
             If MsgBox("Deseja Atualizar o Pedido?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Atenção!") = vbYes Then
 
                 ' The SQL branch uses DELETE without *. Any other TipoBcoDados gets the "Delete *"
@@ -351,8 +352,9 @@ Partial Public Class frmTelaPedidos
         End If
 
         ContaItensDoPedido = ListadePedidos.Count
-        ' Conexao is replaced here with a new connection, which the reader below keeps open while
-        ' pages are printed.
+        ' Conexao is closed and replaced here with a new connection, which the reader below keeps
+        ' open while pages are printed.
+        Conexao.Close()
         Conexao = New System.Data.OleDb.OleDbConnection(ModuloPedidos.ConnectionString)
         MySql = "SELECT  Produto,estoque_descrição as descrição,estoque_referência,qte,pedidos.valor,desconto,vendedor,nome,pedidos.lançamento,data,hora "
 
@@ -366,6 +368,7 @@ Partial Public Class frmTelaPedidos
         ' With no rows, the page counters below are not reset.
         If Not MyDR.HasRows Then
             MsgBox("Itens do Pedido/Orçamento não encontrados. ", MsgBoxStyle.Critical)
+            MyDR.Close() : Conexao.Close()
             Exit Sub
         End If
 

@@ -199,6 +199,21 @@ Public Class TelaPedidosTestes
         Assert.Contains("200 - NÃO INFORMADO", aviso)
         Assert.Contains("300 - NÃO PERTENCE AO PEDIDO.", aviso)
         Assert.Equal(0L, Ler("Pedidos", "select count(*) from pedidos where StatusPedido = '5'"))
+
+        ' An over-quantity before a shortage still blocks; no shortage is offered.
+        Respostas.Enqueue(DialogResult.Yes)
+        Executar(Sub()
+                     tela.btnLimpar.PerformClick()
+                     ChamarPedido(tela, "1000")
+                     Digitar(tela, "100", "12")
+                     Digitar(tela, "200", "3")
+                     tela.btnSalvar.PerformClick()
+                     ' Shortages made directly never come from an over-quantity.
+                     tela.ProcessarFaltas()
+                 End Sub)
+        Assert.DoesNotContain("Deseja Gerar Faltas?", Mensagens(1))
+        Assert.Equal(0L, Ler("Pedidos", "select count(*) from pedidos where StatusPedido = '5'"))
+        Assert.Equal("10", Ler("Pedidos", "select group_concat(qte) from pedidos where número = 1000 and produto = '100'"))
     End Sub
 
     <Fact>
@@ -241,6 +256,11 @@ Public Class TelaPedidosTestes
         Executar(Sub() tela.OperaçãoConferência())
         Assert.Contains("Quantidade de Itens Do Pedido: 15, Quantidade Informada: 14", Mensagens(1))
         Assert.Contains("Produto: 200 - PORCA -> Pedido:  5 -> Conferido:  4", Mensagens(1))
+
+        ' A product checked in two rows is compared by their sum.
+        Gravar("WPED01", "update Pedido2 set qte = 3 where produto = '200'; insert into Pedido2 (Produto, lançamento, qte) values ('200', 3, 2)")
+        Executar(Sub() tela.OperaçãoConferência())
+        Assert.Equal("Pedido Conferido.", Mensagens(2))
     End Sub
 
     <Fact>
@@ -305,11 +325,18 @@ Public Class TelaPedidosTestes
     <Fact>
     Public Sub RateioDescontoGlobal_EspalhaODescontoEAcertaOCentavoNaUltimaLinha()
         Dim tela = NovaConferencia()
-        Gravar("WPED01", "insert into Pedido1 (Produto, lançamento, qte, valor, desconto, Total) values ('100', 1, 1, 100, 0, 100), ('200', 2, 1, 100, 0, 100), ('300', 3, 1, 100, 0, 100)")
+        ' With no items there is nothing to spread.
         DESCONTO_RATEIO = 10
         Executar(Sub() CodigosUtilitarios.RateioDescontoGlobal())
-        Assert.Equal("96.67|96.67|96.66", Ler("WPED01", "select group_concat(valor, '|') from (select valor from Pedido1 order by lançamento)"))
-        Assert.Equal(290.0, Ler("WPED01", "select sum(Total) from Pedido1"))
+        ' 3.33 three times hands out 0.01 too little; 6.67 three times, 0.01 too much.
+        For Each caso In {New With {.Desconto = 10, .Valores = "96.67|96.67|96.66", .Total = 290.0}, New With {.Desconto = 20, .Valores = "93.33|93.33|93.34", .Total = 280.0}}
+            Gravar("WPED01", "delete from Pedido1; insert into Pedido1 (Produto, lançamento, qte, valor, desconto, Total) values ('100', 1, 1, 100, 0, 100), ('200', 2, 1, 100, 0, 100), ('300', 3, 1, 100, 0, 100)")
+            DESCONTO_RATEIO = caso.Desconto
+            Executar(Sub() CodigosUtilitarios.RateioDescontoGlobal())
+            Assert.Equal(caso.Valores, Ler("WPED01", "select group_concat(valor, '|') from (select valor from Pedido1 order by lançamento)"))
+            Assert.Equal(caso.Total, Ler("WPED01", "select sum(Total) from Pedido1"))
+        Next
+        Assert.Empty(Mensagens)
         DESCONTO_RATEIO = 0
     End Sub
 
