@@ -31,6 +31,7 @@ Partial Public Class CalcularFrete
                     Cubagem = Cubagem + (MyDR.Item("altura") * MyDR.Item("largura") * MyDR.Item("profundidade"))
                     PesoTotal = PesoTotal + MyDR.Item("pesototal")
                 Loop
+                MyDR.Close()
                 ' Volume is turned into cubed weight, e.g. one 60×40×50 box gives 120000 / 6000 =
                 ' 20.
                 Cubagem = Cubagem / 6000
@@ -44,6 +45,7 @@ Partial Public Class CalcularFrete
             End If
         Catch ex As Exception
             MsgBox("erro: " & Err.Description)
+            Exit Sub
         End Try
         'Conectando na tabela TAM
         ConnectionStringTransporte = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & PastaSistema & "\Transporte.mdb;User Id=admin;Password=;"
@@ -134,6 +136,7 @@ Partial Public Class CalcularFrete
                     Cubagem = Cubagem + (MyDR.Item("altura") * MyDR.Item("largura") * MyDR.Item("profundidade"))
                     PesoTotal = PesoTotal + MyDR.Item("pesototal")
                 Loop
+                MyDR.Close()
                 ' Cubed weight here is volume × 300 / 1000000, e.g. 120000 → 36. Actual weight
                 ' wins if larger.
                 Cubagem = (Cubagem * 300) / 1000000
@@ -143,6 +146,7 @@ Partial Public Class CalcularFrete
             End If
         Catch ex As Exception
             MsgBox("erro: " & Err.Description)
+            Exit Sub
         End Try
 
 
@@ -172,6 +176,7 @@ Partial Public Class CalcularFrete
         Catch ex As Exception
             MsgBox("Erro Verificando Tabela Rodomax. " & Err.Description)
         End Try
+        ws_calculo = 0
         ' Region and city tests run in order and the first match wins. Each sets a base, divides
         ' it by the row's icms and adds 30%; e.g. with icms 0.5, 25 / 0.5 = 50.00 and 50.00 × 1.3
         ' = 65.00.
@@ -207,8 +212,7 @@ Partial Public Class CalcularFrete
         End If
 
         txtCompICMS.Text = 0 'Zerando o ICMS, porque no Rodomax já está incluso
-        ' The freight is never below the minimum. If no region matched, ws_calculo still holds
-        ' what the last calculation left.
+        ' The freight is never below the minimum. If no region matched, there is no minimum.
         If CDbl(TxtValorDoFrete.Text) < ws_calculo Then
             TxtValorDoFrete.Text = ws_calculo
         End If

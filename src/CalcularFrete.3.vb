@@ -29,6 +29,7 @@ Partial Public Class CalcularFrete
                     Me.Cubagem = Me.Cubagem + (MyDR("altura") * MyDR("largura") * MyDR("profundidade"))
                     Me.PesoTotal = Me.PesoTotal + MyDR("pesototal")
                 Loop
+                MyDR.Close()
 
                 ' Cubed weight: summed height × width × depth, times 300, divided by 1,000,000.
                 ' Example: one 50×40×30 package gives 60,000 × 300 / 1,000,000 = 18.
@@ -74,6 +75,7 @@ Partial Public Class CalcularFrete
             End If
         Catch ex As Exception
             MsgBox("erro: " + Err.Description)
+            Exit Sub
         End Try
         ' A blank packaging value counts as 0 so that the sum below still converts.
         If Me.txtEmbalagem.Text.Trim <> "" Then
@@ -119,6 +121,7 @@ Partial Public Class CalcularFrete
                 End If
 
             End If
+            MydrTransporte.Close()
         Catch ex As Exception
             MsgBox("Erro Verificando Tabela TNT. " + Err.Description)
         End Try
@@ -148,6 +151,7 @@ Partial Public Class CalcularFrete
 
                 txtCompDespacho.Text = FormatNumber(TxDespacho, 2)
             End If
+            MydrTransporte.Close()
         Catch ex As Exception
             MsgBox("Erro Verificando Tx Despacho. " + Err.Description)
         End Try
@@ -177,6 +181,7 @@ Partial Public Class CalcularFrete
                 Me.TaxaSobreNfe = FormatNumber(Me.txtTotalCalcular.Text * Me.TaxaSobreNfe / 100, 2)
                 Me.txtCompSobreNfe.Text = FormatNumber(TaxaSobreNfe, 2)
             End If
+            MydrTransporte.Close()
         Catch ex As Exception
             MsgBox("Erro Verificando Tx Sobre NF-e Sedex. " + Err.Description)
         End Try
@@ -210,6 +215,7 @@ Partial Public Class CalcularFrete
                 End If
                 txtCompGris.Text = FormatNumber(TaxaGris, 2)
             End If
+            MydrTransporte.Close()
         Catch ex As Exception
             MsgBox("Erro Verificando Tx Gris. " + Err.Description)
         End Try

@@ -345,6 +345,7 @@ Partial Public Class CalcularFrete
             Else
                 Lançamento = 0
             End If
+            MyDR.Close()
 
         Catch ex As Exception
 
@@ -372,6 +373,7 @@ Partial Public Class CalcularFrete
             End
 
         End Try
+        Conexao.Close()
 
         DataGridVolumes.DataSource = ds.Tables("PedidosVolume")
 
@@ -477,6 +479,7 @@ Partial Public Class CalcularFrete
     End Sub
     Private Sub VerificarValorFaturar(numPedido As Double)
         If txtValorAdicional.Text.Trim = "" Then txtValorAdicional.Text = 0
+        If txtValorPedido.Text.Trim = "" Then txtValorPedido.Text = 0
         ' This replaces the main order's list with the added order's, so after this call
         ' ListadePedidos holds the last added order.
         ListadePedidos = OListadepedidos.ConsultarPedido(numPedido)
@@ -521,6 +524,7 @@ Partial Public Class CalcularFrete
         Catch ex As Exception
             MsgBox("Erro criando volumes. " + Err.Description)
         End Try
+        Conexao.Close()
         CarregaGridVolumes()
     End Sub
 
@@ -542,14 +546,12 @@ Partial Public Class CalcularFrete
                 Catch ex As Exception
                     MsgBox("Erro excluindo volume. " + Err.Description)
                 End Try
-                ' ExecuteNonQuery leaves the connection open, so it is closed here before the
-                ' reload.
+                ' ExecuteNonQuery leaves the connection open, so it is closed here.
                 Conexao.Close()
-                CarregaGridVolumes()
-                ' The reload replaces the grid's rows, which ends this loop over them.
-                Exit For
             End If
         Next
+        ' The grid is reloaded once, after every selected volume is deleted.
+        CarregaGridVolumes()
 
     End Sub
 

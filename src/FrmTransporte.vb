@@ -29,9 +29,9 @@ Public Class FrmTransporte
                     End If
 
 
-                    ' The file path goes straight into the connection string; the Jet provider
-                    ' reads the sheet through OLE DB.
-                    Dim cnexcel As String = "Provider=Microsoft.jet.OLEDB.4.0;Data Source =" & caminho & ";Extended Properties=Excel 4.0;"
+                    ' The file path goes straight into the connection string; the ACE provider
+                    ' reads the sheet through OLE DB, in the format of the file's extension.
+                    Dim cnexcel As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source =" & caminho & ";Extended Properties=" & If(caminho.ToLower.EndsWith(".xlsx"), "Excel 12.0 Xml", "Excel 8.0") & ";"
 
                     Dim CN_Excel = New System.Data.OleDb.OleDbConnection
                     CN_Excel.ConnectionString = cnexcel
@@ -42,6 +42,7 @@ Public Class FrmTransporte
                     Da_Excel = New OleDbDataAdapter("SELECT * FROM [Tabela TNT$]", CN_Excel)
                     dt = New DataTable
                     Da_Excel.Fill(dt)
+                    CN_Excel.Close()
                     dgvDados.DataSource = dt
                     dgvDados.Refresh()
 
@@ -74,6 +75,7 @@ Public Class FrmTransporte
     Private Sub configuraDataGridView()
         Me.Controls.Add(dgvDados) '"Adiciona m DataGridView ao form
         dgvDados.DataSource = Nothing
+        dgvDados.Rows.Clear()
 
         ' Example: a file with 3 non-empty lines gives 3 columns.
         dgvDados.ColumnCount = QuantidadeLinhas '"Configura a quantidade de colunas a serem geradas
@@ -126,9 +128,9 @@ Public Class FrmTransporte
         freader.Close()
         '\Mostra o nome das colunas
         With dgvDados
-            .Columns(0).DisplayIndex = 0
-            .Columns(1).DisplayIndex = 1
-            .Columns(2).DisplayIndex = 2
+            If .ColumnCount > 0 Then .Columns(0).DisplayIndex = 0
+            If .ColumnCount > 1 Then .Columns(1).DisplayIndex = 1
+            If .ColumnCount > 2 Then .Columns(2).DisplayIndex = 2
         End With
 
     End Sub

@@ -50,11 +50,12 @@ Public Class FreteTestes
         Dim frete = AbrirFrete()
         Executar(Sub()
                      Volume(frete, "", "50", "40", "30", "10")
-                     Volume(frete, "2", "50", "40", "30", "10")
-                     Assert.Equal(2, frete.DataGridVolumes.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+                     Volume(frete, "3", "50", "40", "30", "10")
+                     Assert.Equal(3, frete.DataGridVolumes.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
                      Assert.Equal("", frete.txtAltura.Text)
                      frete.DataGridVolumes.ClearSelection()
                      frete.DataGridVolumes.Rows(1).Selected = True
+                     frete.DataGridVolumes.Rows(2).Selected = True
                      frete.Button8.PerformClick()
                  End Sub)
         Assert.Equal({"Informar quantidade de volume(s)"}, Mensagens)
@@ -77,6 +78,11 @@ Public Class FreteTestes
                      frete.Button10.PerformClick()
                      Assert.Equal(0, frete.ListaPedidos.Items.Count)
                      Assert.Equal(45D, CDec(frete.txtTotalCalcular.Text))
+                     ' After Limpar the order value is empty: the additional order is the total.
+                     frete.Button3.PerformClick()
+                     frete.txtPedidoAdicional.Text = "2000"
+                     Tecla(frete.txtPedidoAdicional, Keys.Enter)
+                     Assert.Equal(30D, CDec(frete.txtTotalCalcular.Text))
                  End Sub)
     End Sub
 
@@ -141,6 +147,10 @@ Public Class FreteTestes
                      ' Grande São Paulo: 25 / icms 0.5 = 50, x 1.3 = 65, above the table's 40.
                      Assert.Equal(65D, CDec(frete.TxtValorDoFrete.Text))
                      Assert.Equal(1.2D, CDec(frete.txtCompSobreNfe.Text))
+                     ' A region of no group has no minimum: the table's freight stands.
+                     frete.TxtRegião.Text = "Local"
+                     frete.BtnCalcularFrete.PerformClick()
+                     Assert.Equal(40D, CDec(frete.TxtValorDoFrete.Text))
                  End Sub)
     End Sub
 
@@ -180,7 +190,7 @@ Public Class FreteTestes
         Dim planilha = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(FreteTestes).Assembly.Location), "Dados", "tabela-tnt.xlsx")
         Dim arquivo = IO.Path.Combine(IO.Path.GetTempPath(), "tabela-frete.txt")
         IO.File.WriteAllLines(arquivo, {"SP;50,00", "", "RJ;60,00", "MG;70,00"})
-        Dim colunas As String() = Nothing, linhas As String() = Nothing, linhasTexto As String() = Nothing
+        Dim colunas As String() = Nothing, linhas As String() = Nothing, linhasTexto As String() = Nothing, segundoTexto As String() = Nothing
         Dialogos.Enqueue(Sub(transporte)
                              Dim importar = DirectCast(transporte, FrmTransporte)
                              importar.ComboTipoArquivo.Text = "Excel"
@@ -193,12 +203,18 @@ Public Class FreteTestes
                              Dialogos.Enqueue(Sub(seletor) EscolherArquivo(seletor, arquivo))
                              importar.Button1.PerformClick()
                              linhasTexto = importar.dgvDados.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray()
+                             ' A second text file, of two lines, takes the place of the first.
+                             IO.File.WriteAllLines(arquivo, {"PR;80,00", "SC;90,00"})
+                             Dialogos.Enqueue(Sub(seletor) EscolherArquivo(seletor, arquivo))
+                             importar.Button1.PerformClick()
+                             segundoTexto = importar.dgvDados.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray()
                              importar.Button3.PerformClick()
                          End Sub)
         Executar(Sub() frete.Button4.PerformClick())
         Assert.Equal({"Peso", "SP - Capital"}, colunas)
         Assert.Equal({"10|50,5", "20|70"}, linhas)
         Assert.Equal({"SP;50,00", "RJ;60,00", "MG;70,00"}, linhasTexto)
+        Assert.Equal({"PR;80,00", "SC;90,00"}, segundoTexto)
         Assert.Empty(Mensagens)
     End Sub
 
