@@ -98,6 +98,7 @@ Partial Public Class frmTelaPedidos
                         e.Graphics.DrawString(MyDr1("Telefone"), FonteBarra, Brushes.Black, 52, PosicaoDaLinha, stringFormat3)
                     End If
                 End If
+                MyDr1.Close()
             End If
         End If
 
@@ -113,8 +114,8 @@ Partial Public Class frmTelaPedidos
                     Dim NomeRua As String = MyDr1("Rua") & "," & MyDr1("Numero") & "," & MyDr1("Bairro") & "," & MyDr1("CEP") & "," & MyDr1("Cidade") & "," & MyDr1("Estado") & "," & MyDr1("complemento")
                     Dim endereco1 As String = Mid(NomeRua, 1, 45)
                     Dim endereco2 As String = Mid(NomeRua, 46, 45)
-                    Dim endereco3 As String = Mid(NomeRua, 92, 45)
-                    Dim endereco4 As String = Mid(NomeRua, 138, 45)
+                    Dim endereco3 As String = Mid(NomeRua, 91, 45)
+                    Dim endereco4 As String = Mid(NomeRua, 136, 45)
                     ' Each nonblank chunk takes a 15-unit line and blank chunks take no space, so
                     ' a short address prints fewer lines.
                     If endereco1.Trim <> "" Then
@@ -137,6 +138,7 @@ Partial Public Class frmTelaPedidos
                         e.Graphics.DrawString(endereco4, FonteBarra, Brushes.Black, 5, PosicaoDaLinha, stringFormat3)
                     End If
                 End If
+                MyDr1.Close()
             End If
         End If
 

@@ -81,9 +81,8 @@ Partial Public Class frmTelaPedidos
 
         If MyDrEmpresa.Read Then
             ' Pads the company name to 50 characters, so a 4-character name gets 46 trailing
-            ' spaces. A name longer than 50 characters gives Space a negative length, which raises
-            ' an exception.
-            CodEmpresa = Trim(MyDrEmpresa("Empresa")) & Space(50 - Len(Trim(MyDrEmpresa("Empresa"))))
+            ' spaces. A longer name gets none.
+            CodEmpresa = Trim(MyDrEmpresa("Empresa")) & Space(Math.Max(0, 50 - Len(Trim(MyDrEmpresa("Empresa")))))
         End If
 
         y = 10
@@ -196,6 +195,9 @@ Partial Public Class frmTelaPedidos
         If MyDR.Read Then
             iTelefone = MyDR("Telefone")
             iContato = MyDR("Contato")
+        Else
+            iTelefone = DBNull.Value
+            iContato = DBNull.Value
         End If
 
         Sql = "Select Rua, Numero, CEP, Estado, Bairro, Cidade,complemento from enderecos where codcli = ?"
@@ -257,7 +259,7 @@ Partial Public Class frmTelaPedidos
         If IsDBNull(iRua) And IsDBNull(iNumero) Then
             page1.AddLT_MM(21, 30, New Root.Reports.RepString(lArialNormal6, "XXX"))
         Else
-            page1.AddLT_MM(21, 30, New Root.Reports.RepString(lArialNormal6, Trim(iRua) & ", " & Trim(iNumero) & " " & Trim(iComplemento)))
+            page1.AddLT_MM(21, 30, New Root.Reports.RepString(lArialNormal6, Trim(iRua & "") & ", " & Trim(iNumero & "") & " " & Trim(iComplemento & "")))
         End If
         If IsDBNull(iCEP) Then
             page1.AddLT_MM(107, 30, New Root.Reports.RepString(lArialNormal6, "_____-___"))
@@ -292,11 +294,11 @@ Partial Public Class frmTelaPedidos
         End If
 
         page1.AddLT_MM(173, 38, New Root.Reports.RepString(lArialNormal6, NomeRepresentante))
-        ' Without an e-mail, "Pedido Cliente" moves left to 89 mm and the Tipo text is not
-        ' printed.
+        ' Without an e-mail, "Pedido Cliente" moves left to 89 mm.
         If IsDBNull(iEmail) Then
             page1.AddLT_MM(5, 41, New Root.Reports.RepString(lArialNormal6, "e-mail   : "))
             page1.AddLT_MM(89, 41, New Root.Reports.RepString(lArialNormal6, " Pedido Cliente: " & PedidoCliente))
+            page1.AddLT_MM(149, 41, New Root.Reports.RepString(lArialNormal6, " Tipo: " & StatusPedido))
         Else
             page1.AddLT_MM(5, 41, New Root.Reports.RepString(lArialNormal6, "e-mail   : " & iEmail))
             page1.AddLT_MM(107, 41, New Root.Reports.RepString(lArialNormal6, "Pedido Cliente: " & PedidoCliente))
@@ -401,6 +403,7 @@ Partial Public Class frmTelaPedidos
             If MydrLocal.Read Then
                 page1.AddRightMM(148, y + 2, New Root.Reports.RepString(lCourieritem, MydrLocal("descrição")))
             End If
+            MydrLocal.Close()
 
             ' Amounts get thousands grouping and two decimals, using the current culture's
             ' separators.
@@ -429,6 +432,16 @@ Partial Public Class frmTelaPedidos
 
         Loop
 
+        ' The totals and the signature take 50 mm below the last row; past the page's foot they
+        ' go on a new page.
+        If y + 50 > 286 Then
+            page1.AddLT_MM(5, 289, New Root.Reports.RepLineMM(working_pen, 200, 0))
+            PageCounter = PageCounter + 1
+            page1.AddCB_MM(197, 292, New Root.Reports.RepString(lArialNormal6, "Página. " & PageCounter))
+            page1.AddCB_MM(18, 292, New Root.Reports.RepString(lArialNormal6, "Orçamento: " & Eproduto))
+            page1 = New Root.Reports.Page(report)
+            y = 6
+        End If
         page1.AddLT_MM(5, y + 5, New Root.Reports.RepLineMM(working_pen, 200, 0))
 
 
@@ -459,8 +472,8 @@ Partial Public Class frmTelaPedidos
         End Try
         page1.AddLT_MM(5, y + 20, New Root.Reports.RepLineMM(working_pen, 200, 0))
 
-        ' The customer name comes from the form's text box, not from the clientes row read above.
-        page1.AddLT_MM(5, y + 22, New Root.Reports.RepString(lCourieritem, "Cliente: " & txtNomeCliTB1.Text))
+        ' The customer name comes from the clientes row read above.
+        page1.AddLT_MM(5, y + 22, New Root.Reports.RepString(lCourieritem, "Cliente: " & iRazaoSocial))
         page1.AddLT_MM(5, y + 27, New Root.Reports.RepString(lCourieritem, "RG: " & iRgInscr))
 
         page1.AddLT_MM(5, y + 45, New Root.Reports.RepLineMM(working_pen, 80, 0))

@@ -135,9 +135,9 @@ Partial Public Class frmTelaPedidos
                 Pag.AddCB_MM(30, 20, New RepImageMM(im_path, 50, 20))
             End If
 
-            ' This pads the company name to 50 characters. A 12-character name gets 38 spaces.
-            ' Space raises an ArgumentException when the trimmed name is longer than 50.
-            CodEmpresa = Trim(Empresa.b) & Space(50 - Len(Trim(Empresa.b)))
+            ' This pads the company name to 50 characters. A 12-character name gets 38 spaces,
+            ' a longer name none.
+            CodEmpresa = Trim(Empresa.b) & Space(Math.Max(0, 50 - Len(Trim(Empresa.b))))
             Pular_Linha = 10
             Pag.AddCB_MM(5, New RepString(Times1014, Empresa.b))
             Endereco = Trim(Empresa.Endereço) & "," & Trim(Empresa.Numero) & " - " & Trim(Empresa.Bairro) & " - " & Trim(Empresa.Cidade) & " - " & Trim(Empresa.Estado) & " CEP:" & Trim(Empresa.Cep)
@@ -245,6 +245,9 @@ Partial Public Class frmTelaPedidos
             If MyDR.Read = True Then
                 iTelefone = MyDR.Item("Telefone")
                 iContato = MyDR.Item("Contato")
+            Else
+                iTelefone = DBNull.Value
+                iContato = DBNull.Value
             End If
 
             Sql = "Select Rua, Numero, CEP, Estado, Bairro, Cidade,complemento from enderecos where codcli = " + iCodCliente & ""
@@ -293,6 +296,10 @@ Partial Public Class frmTelaPedidos
                 Else
                     iComplemento = MyDR.Item("complemento")
                 End If
+            Else
+                ' Without an address row the placeholders below are printed.
+                iRua = DBNull.Value : iNumero = DBNull.Value : iCEP = DBNull.Value : iEstado = DBNull.Value
+                iBairro = DBNull.Value : iCidade = DBNull.Value : iComplemento = DBNull.Value
             End If
 
             Pag.AddLT_MM(21, 22, New RepString(Times810, ListadePedidos.Item(x).número & " - " & ws_Classificação))
@@ -346,6 +353,7 @@ Partial Public Class frmTelaPedidos
             If IsDBNull(iEmail) Then
                 Pag.AddLT_MM(5, 41, New RepString(Times810, "e-mail           "))
                 Pag.AddLT_MM(110, 41, New RepString(Times810, "Pedido Cliente: " & PedidoCliente))
+                Pag.AddLT_MM(149, 41, New RepString(Times810, " Tipo: " & StatusPedido))
             Else
                 Pag.AddLT_MM(5, 41, New RepString(Times810, "e-mail           " & iEmail))
                 Pag.AddLT_MM(110, 41, New RepString(Times810, "Pedido Cliente: " & PedidoCliente))
@@ -539,19 +547,29 @@ Partial Public Class frmTelaPedidos
             '* Imprime Fim dos Produtos
             '**********************************************************************
 
+            ' The totals and the signature take 50 mm below the last row; past the page's foot
+            ' they go on a new page.
+            If Pular_Linha + 50 > 286 Then
+                Pag.AddLT_MM(5, 289, New RepLineMM(a_pen, 200, 0))
+                Pagina = Pagina + 1
+                Pag.AddCB_MM(197, 292, New RepString(Times810, "Página. " & Pagina))
+                Pag.AddCB_MM(18, 292, New RepString(Times810, "Pedido: " & ListadePedidos.Item(x).número))
+                Pag = New Page(Doc)
+                Pular_Linha = 6
+            End If
             Pag.AddLT_MM(5, Pular_Linha + 5, New RepLineMM(a_pen, 200, 0))
             Pag.AddRightMM(188, Pular_Linha + 9, New RepString(Courier15, "SubTotal    R$ "))
             Pag.AddRightMM(188, Pular_Linha + 13, New RepString(Courier15, "Descontos    R$ "))
             Pag.AddRightMM(188, Pular_Linha + 17, New RepString(Courier15, "Total     R$ "))
             ' The subtotal adds the summed line discounts back onto the order's net value. For
             ' example, valor 90.00 with DescontoTotal 10.00 prints 100.00. The discount row below
-            ' shows the order's own desconto field, not DescontoTotal.
+            ' shows the same DescontoTotal, so SubTotal less Descontos is the Total.
             Pag.AddRightMM(205, Pular_Linha + 9, New RepString(Courier15, Format(ListadePedidos.Item(x).valor + DescontoTotal, "###,##0.00")))
-            Pag.AddRightMM(205, Pular_Linha + 13, New RepString(Courier15, Format(ListadePedidos.Item(x).desconto, "###,##0.00")))
+            Pag.AddRightMM(205, Pular_Linha + 13, New RepString(Courier15, Format(DescontoTotal, "###,##0.00")))
             Pag.AddRightMM(205, Pular_Linha + 17, New RepString(Courier15, Format(ListadePedidos.Item(x).valor, "###,##0.00")))
             Pag.AddRightMM(156, Pular_Linha + 9, New RepString(Courier15, ProdUnitario & " Itens"))
             Pag.AddLT_MM(5, Pular_Linha + 20, New RepLineMM(a_pen, 200, 0))
-            Pag.AddLT_MM(5, Pular_Linha + 22, New RepString(Courier15, "Cliente: " & txtNomeCliTB1.Text))
+            Pag.AddLT_MM(5, Pular_Linha + 22, New RepString(Courier15, "Cliente: " & iRazaoSocial))
             Pag.AddLT_MM(5, Pular_Linha + 27, New RepString(Courier15, "RG: " & iRgInscr))
 
             Pag.AddLT_MM(5, Pular_Linha + 45, New RepLineMM(a_pen, 80, 0))

@@ -70,6 +70,22 @@ Public Class RelatoriosTestes
                            End Sub)
         Assert.Contains("45 - CLIENTE MODELO LTDA", pdf)
         Assert.Contains("50 - OUTRO CLIENTE SA", pdf)
+        ' Each order signs with its own client; client 50 has no phone or address row.
+        Assert.Contains("Cliente: CLIENTE MODELO LTDA", pdf)
+        Assert.Contains("Cliente: OUTRO CLIENTE SA", pdf)
+        Assert.Single(Text.RegularExpressions.Regex.Matches(pdf, "5555-6666"))
+        Assert.Single(Text.RegularExpressions.Regex.Matches(pdf, "AV PAULISTA"))
+
+        ' 41 item rows end near the foot of the first page: the totals go on a second one.
+        Gravar("Pedidos", "insert into pedidos (número, lançamento, cliente, vendedor, valor, data, Descrição) values (3000, 0, 45, 1, 41, '2026/12/11', '');
+            insert into pedidos (número, lançamento, cliente, vendedor, produto, qte, valor, data, Descrição) with recursive n(i) as (select 1 union all select i + 1 from n where i < 41) select 3000, i, 45, 1, '300', 1, 1, '2026/12/11', '' from n")
+        pdf = Imprimir(Sub(f)
+                           f.Checkfaixa.Checked = True
+                           f.TxtPedidoInicial.Text = "3000"
+                           f.TxtPedidoFinal.Text = "3000"
+                       End Sub)
+        Assert.Contains("41 Itens", pdf)
+        Assert.Contains("Página. 2", pdf)
 
         pdf = Imprimir(Sub(f)
                            f.Checkfaixa.Checked = True
@@ -126,6 +142,14 @@ Public Class RelatoriosTestes
         Assert.Matches("PARAFUSO ESPECIAL\s+A-01\s+100,00\s+10,00\s+190,00", pdf)
         Assert.Matches("5 Itens\s+SubTotal\s+R\$\s+260,00", pdf)
         Assert.Matches("Total\s+R\$\s+250,00", pdf)
+        Assert.Contains("Cliente: CLIENTE MODELO LTDA", pdf)
+
+        ' A client with no phone row and an address without complement.
+        Gravar("Pedidos", "delete from telefones; update enderecos set Complemento = null")
+        Executar(Sub() tela.ImprimindoOrçamentoA4())
+        pdf = Texto(arquivo)
+        Assert.Contains("AV PAULISTA, 1000", pdf)
+        Assert.DoesNotContain("5555-6666", pdf)
     End Sub
 
 End Class
