@@ -4,7 +4,7 @@ Imports System.IO
 Imports WS
 Imports Pedidos.BLL
 Imports Pedidos.Model
-Imports Pedidos.Modulo
+Imports Pedidos.ModuloPedidos
 
 Partial Public Class frmTelaPedidos
     Inherits System.Windows.Forms.Form

@@ -1,7 +1,7 @@
 Imports Pedidos.Model
 Imports Pedidos.BLL
 Imports System.Data.SqlClient
-Imports Reports.Reports
+Imports Root.Reports
 Imports BarcodeLib
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmTelaPedidos
