@@ -83,13 +83,13 @@ Partial Public Class CalcularFrete
         Else
             Me.txtEmbalagem.Text = 0
         End If
-        Me.ws_calculo = CDec(CDec(Me.FreteParcial) + Me.txtEmbalagem.Text)
-        Me.TxtValorDoFrete.Text = CDec(CDec(Me.ws_calculo))
+        Me.ws_calculo = Me.FreteParcial + Me.txtEmbalagem.Text
+        Me.TxtValorDoFrete.Text = Me.ws_calculo
     End Sub
     Private Sub TNT_VerificarICMS()
         ' Gross-up divisor: with Icms 12, the divisor is 0.88, so a subtotal of 100 becomes 113.64
         ' and the ICMS part is 13.64.
-        Me.TaxaICMS = CDec((100 - Me.Estados.Icms) / 100)
+        Me.TaxaICMS = (100 - Me.Estados.Icms) / 100
         Me.ws_calculo = CDec(Me.Fator1)
         Me.Fator1 = FormatNumber((Me.Fator1 / Me.TaxaICMS), 2)
         Me.txtCompICMS.Text = FormatNumber(Me.Fator1 - CDec(Me.ws_calculo), 2)
@@ -101,7 +101,7 @@ Partial Public Class CalcularFrete
         ' Jet SQL expects a dot as the decimal separator, so the comma from a culture-formatted
         ' decimal is swapped. The row chosen is the weight band whose Pesode..Pesoaté range
         ' contains the weight.
-        Sql = "Select * from TNT where " & Replace(CDec(Peso), ",", ".") & " >= Pesode  And " & Replace(CDec(Peso), ",", ".") & " <= Pesoaté "
+        Sql = "Select * from TNT where " & Replace(Peso, ",", ".") & " >= Pesode  And " & Replace(Peso, ",", ".") & " <= Pesoaté "
 
         ConexaoTransporte = New OleDb.OleDbConnection(ConnectionStringTransporte)
         If ConexaoTransporte.State = ConnectionState.Closed Then ConexaoTransporte.Open()
