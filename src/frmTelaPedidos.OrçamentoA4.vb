@@ -48,7 +48,7 @@ Partial Public Class frmTelaPedidos
         Dim lCourierTot As Root.Reports.FontProp = New Root.Reports.FontPropMM(f1, 3.2)
 
         Dim y As Integer
-        Dim Eproduto As String
+        Dim NúmeroDoOrçamento As String
 
         Dim QT As Decimal
 
@@ -124,20 +124,20 @@ Partial Public Class frmTelaPedidos
         page1.AddLT_MM(90, 38, New Root.Reports.RepString(lArialNormal6, "Inscr.Est:"))
         page1.AddLT_MM(150, 38, New Root.Reports.RepString(lArialNormal6, "Representante:"))
 
-        ' Eproduto is set only when the order tab can take focus. An empty number box falls back
+        ' NúmeroDoOrçamento is set only when the order tab can take focus. An empty number box falls back
         ' to UltimoOrçamento1.
         If tbPedido1.CanFocus Then
             If txtPedNumTB1.Text = "" Then
-                Eproduto = UltimoOrçamento1
+                NúmeroDoOrçamento = UltimoOrçamento1
             Else
-                Eproduto = txtPedNumTB1.Text
+                NúmeroDoOrçamento = txtPedNumTB1.Text
             End If
 
         End If
 
         Sql = "Select * from orçamentos where número = ?"
         cmd = New OleDb.OleDbCommand(Sql, Conexao)
-        cmd.Parameters.AddWithValue("?", Eproduto)
+        cmd.Parameters.AddWithValue("?", NúmeroDoOrçamento)
         If Conexao.State = ConnectionState.Closed Then cmd.Connection.Open()
         MyDR = cmd.ExecuteReader
 
@@ -239,7 +239,7 @@ Partial Public Class frmTelaPedidos
             iTelefone = ""
             iContato = ""
         End If
-        page1.AddLT_MM(21, 22, New Root.Reports.RepString(lArialNormal6, Eproduto))
+        page1.AddLT_MM(21, 22, New Root.Reports.RepString(lArialNormal6, NúmeroDoOrçamento))
         page1.AddLT_MM(107, 22, New Root.Reports.RepString(lArialNormal6, iVendedorNome))
         page1.AddLT_MM(163, 22, New Root.Reports.RepString(lArialNormal6, iData))
         page1.AddLT_MM(21, 26, New Root.Reports.RepString(lArialNormal6, CódigoCliente & " - " & iRazaoSocial))
@@ -326,7 +326,7 @@ Partial Public Class frmTelaPedidos
         Sql = "SELECT DISTINCT transportadora.empresa, transportadora.fone1, orçamentos.anotação1 FROM transportadora, orçamentos "
         Sql = Sql & "WHERE val(orçamentos.anotação1) = transportadora.código And orçamentos.número = ?"
         cmd = New OleDb.OleDbCommand(Sql, Conexao)
-        cmd.Parameters.AddWithValue("?", Eproduto)
+        cmd.Parameters.AddWithValue("?", NúmeroDoOrçamento)
         MyDR = cmd.ExecuteReader
         If MyDR.Read Then
             page1.AddLT_MM(29, 61, New Root.Reports.RepString(lArialNormal6, MyDR("empresa")))
@@ -362,7 +362,7 @@ Partial Public Class frmTelaPedidos
         Sql = "SELECT orça_itens.descricao,produto,estoque_codbarras,estoque_tabela,valor,qte,descto as desconto, qte*valor-desconto As Total,estoque_local FROM"
         Sql = Sql & " orça_itens,produtos WHERE número = ?  And produto = estoque_codigo order by lançamento  "
         cmd = New OleDb.OleDbCommand(Sql, Conexao)
-        cmd.Parameters.AddWithValue("?", Eproduto)
+        cmd.Parameters.AddWithValue("?", NúmeroDoOrçamento)
         MyDR = cmd.ExecuteReader
         y = 76
         QT = 0
@@ -382,8 +382,8 @@ Partial Public Class frmTelaPedidos
 
             ' QT sums quantities, not rows, so lines of 2 and 3 units print as "5 Itens".
             QT = QT + MyDR("qte")
-            Dim RSocial As String = MyDR("descricao")
-            Dim Eproduto1 As String = MyDR("Produto")
+            Dim DescriçãoDoProduto As String = MyDR("descricao")
+            Dim CódigoDoProduto As String = MyDR("Produto")
             If IsDBNull(MyDR("estoque_codbarras")) Then
                 CodBarras = ""
             Else
@@ -391,9 +391,9 @@ Partial Public Class frmTelaPedidos
             End If
 
             page1.AddRT_MM(13, y, New Root.Reports.RepString(lCourieritem, MyDR("QTE")))
-            page1.AddLT_MM(18, y, New Root.Reports.RepString(lCourieritem, Eproduto1))
+            page1.AddLT_MM(18, y, New Root.Reports.RepString(lCourieritem, CódigoDoProduto))
             ' The description is cut to 60 characters so it does not run into the Local column.
-            page1.AddLT_MM(40, y, New Root.Reports.RepString(lCourieritem, Mid(RSocial, 1, 60)))
+            page1.AddLT_MM(40, y, New Root.Reports.RepString(lCourieritem, Mid(DescriçãoDoProduto, 1, 60)))
 
             Sql = "SELECT código,descrição FROM localização WHERE código = ?"
             cmd = New OleDb.OleDbCommand(Sql, Conexao)
@@ -422,7 +422,7 @@ Partial Public Class frmTelaPedidos
                 PageCounter = PageCounter + 1
                 ' y+6 is 292, the same footer height used for the last page.
                 page1.AddCB_MM(197, y + 6, New Root.Reports.RepString(lArialNormal6, "Página. " & PageCounter))
-                page1.AddCB_MM(18, y + 6, New Root.Reports.RepString(lArialNormal6, "Orçamento: " & Eproduto))
+                page1.AddCB_MM(18, y + 6, New Root.Reports.RepString(lArialNormal6, "Orçamento: " & NúmeroDoOrçamento))
                 ' All drawing below goes to the new page, and the full page is left behind.
                 page1 = New Root.Reports.Page(report)
 
@@ -438,7 +438,7 @@ Partial Public Class frmTelaPedidos
             page1.AddLT_MM(5, 289, New Root.Reports.RepLineMM(working_pen, 200, 0))
             PageCounter = PageCounter + 1
             page1.AddCB_MM(197, 292, New Root.Reports.RepString(lArialNormal6, "Página. " & PageCounter))
-            page1.AddCB_MM(18, 292, New Root.Reports.RepString(lArialNormal6, "Orçamento: " & Eproduto))
+            page1.AddCB_MM(18, 292, New Root.Reports.RepString(lArialNormal6, "Orçamento: " & NúmeroDoOrçamento))
             page1 = New Root.Reports.Page(report)
             y = 6
         End If
@@ -450,7 +450,7 @@ Partial Public Class frmTelaPedidos
         Sql = "SELECT sum(qte) as qte ,sum(valor) as valor ,sum(descto) as desconto,sum((valor*qte)-descto) as total" & vbTab & "FROM `orça_itens` where número = ?"
         Try
             cmd = New OleDb.OleDbCommand(Sql, Conexao)
-            cmd.Parameters.AddWithValue("?", Eproduto)
+            cmd.Parameters.AddWithValue("?", NúmeroDoOrçamento)
             MyDR = cmd.ExecuteReader
             If MyDR.Read Then
                 page1.AddRightMM(188, y + 9, New Root.Reports.RepString(lCourieritem, "SubTotal    R$ "))
@@ -485,11 +485,11 @@ Partial Public Class frmTelaPedidos
 
         PageCounter = PageCounter + 1
         page1.AddCB_MM(197, 292, New Root.Reports.RepString(lArialNormal6, "Página. " & PageCounter))
-        page1.AddCB_MM(18, 292, New Root.Reports.RepString(lArialNormal6, "Orçamento: " & Eproduto))
+        page1.AddCB_MM(18, 292, New Root.Reports.RepString(lArialNormal6, "Orçamento: " & NúmeroDoOrçamento))
 
         ' Number and user code are joined with no separator, so order 123 by user 7 gives
         ' "orçamento-1237.pdf".
-        CaminhoDocALT = App_Path() & "\orçamento-" & Eproduto & CódigoDoUsuário & ".pdf"
+        CaminhoDocALT = App_Path() & "\orçamento-" & NúmeroDoOrçamento & CódigoDoUsuário & ".pdf"
 
         Try
             report.Save(CaminhoDocALT)
