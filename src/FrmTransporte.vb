@@ -21,8 +21,8 @@ Public Class FrmTransporte
                     Dim novo As New OpenFileDialog
                     novo.Filter = "Arquivos Excel |*.xls;*.xlsx"
                     Dim caminho As String
-                    ' 1 is DialogResult.OK; cancelling leaves without touching the grid.
-                    If novo.ShowDialog = 1 Then
+                    ' Cancelling leaves without touching the grid.
+                    If novo.ShowDialog = DialogResult.OK Then
                         caminho = novo.FileName
                     Else
                         Exit Sub
@@ -55,7 +55,7 @@ Public Class FrmTransporte
                     Dim open As New OpenFileDialog
                     open.Filter = "Arquivos Texto |*.txt"
                     Dim arquivo As String
-                    If open.ShowDialog = 1 Then
+                    If open.ShowDialog = DialogResult.OK Then
                         arquivo = open.FileName
                     Else
                         Exit Sub
