@@ -133,7 +133,7 @@ Friend Class CodigosUtilitarios
         End If
         MyDR.Close()
 
-        Dim Totalite As Decimal = Nothing
+        Dim QteDoItem As Decimal = Nothing
         Sql = "select lançamento,produto, valor, qte,Total from " & AbaTabelaPedido & ""
         cmd = New OleDb.OleDbCommand(Sql, ConexaoWped)
         MyDR = cmd.ExecuteReader(CommandBehavior.CloseConnection)
@@ -161,7 +161,7 @@ Friend Class CodigosUtilitarios
                 cmd.CommandText = MySql
                 cmd.ExecuteNonQuery()
                 Contador = MyDR("lançamento")
-                Totalite = (MyDR("qte"))
+                QteDoItem = (MyDR("qte"))
             Loop
 
             ' Any rounding gap between DESCONTO_RATEIO and the discount actually handed out is
@@ -170,11 +170,11 @@ Friend Class CodigosUtilitarios
             ' missing 0.01 comes off the last row.
             If DESCONTO_RATEIO < TotalDescontoRT Then
                 TOTAL_RT = FormatNumber(TOTAL_RT - (DESCONTO_RATEIO - TotalDescontoRT), 2)
-                MySql = "update " & AbaTabelaPedido & " set desconto = '0', valor ='" & TOTAL_RT & "', Total = '" & TOTAL_RT * Totalite & "'  where produto ='" & Replace(ProdutoRT, "'", "''") & "' and lançamento =" & Contador
+                MySql = "update " & AbaTabelaPedido & " set desconto = '0', valor ='" & TOTAL_RT & "', Total = '" & TOTAL_RT * QteDoItem & "'  where produto ='" & Replace(ProdutoRT, "'", "''") & "' and lançamento =" & Contador
             End If
             If DESCONTO_RATEIO > TotalDescontoRT Then
                 TOTAL_RT = FormatNumber(TOTAL_RT - (DESCONTO_RATEIO - TotalDescontoRT), 2)
-                MySql = "update " & AbaTabelaPedido & " set desconto = '0', valor ='" & TOTAL_RT & "', Total = '" & TOTAL_RT * Totalite & "'  where produto ='" & Replace(ProdutoRT, "'", "''") & "' and lançamento =" & Contador
+                MySql = "update " & AbaTabelaPedido & " set desconto = '0', valor ='" & TOTAL_RT & "', Total = '" & TOTAL_RT * QteDoItem & "'  where produto ='" & Replace(ProdutoRT, "'", "''") & "' and lançamento =" & Contador
             End If
             ' When the two amounts are equal, MySql still holds the last row's update from the
             ' loop, so it is run again with the same values.
